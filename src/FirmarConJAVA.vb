@@ -1,0 +1,116 @@
+Imports es.mityc.firmaJava.libreria.utilidades
+Imports es.mityc.firmaJava.libreria.xades
+Imports es.mityc.javasign.pkstore
+Imports es.mityc.javasign.pkstore.keystore
+Imports java.io
+Imports java.security.cert
+Imports java.security
+Imports java.util
+Imports es.mityc.javasign.xml.refs
+Imports es.mityc.javasign.xml.xades.policy.facturae
+Imports es.mityc.javasign.xml.xades.policy
+Imports org.w3c.dom
+Imports es.mityc.firmaJava.libreria.xades.elementos.xades
+Imports java.net
+Imports es.mityc.javasign.trust
+Imports javax.xml.parsers
+
+Module FirmarConJAVA
+    Sub FirmaXML()
+        Dim privateKey As PrivateKey = Nothing
+        Dim provider As Provider = Nothing
+
+        'para leer un fichero pfx
+        privateKey = Nothing
+        provider = Nothing
+        ' This runs outside the Try, so a missing file or wrong password raises to the caller
+        ' instead of reaching the message box below.
+        Dim certificado As X509Certificate = LoadCertificate(NameFicheroFB2, PassWordFB2, privateKey, provider)
+
+        Try
+            Dim dataToSign As DataToSign
+            Dim firma As es.mityc.firmaJava.libreria.xades.FirmaXML
+            Dim docsFirmados As Object()
+
+            If Not certificado Is Nothing Then
+                ' These are shared fields, so the trust and Facturae 3.1 policy settings hold for
+                ' every later signature in the process.
+                TrustFactory.instance = TrustFactory.newInstance()
+                TrustFactory.truster = PropsTruster.getInstance()
+
+                PoliciesManager.POLICY_SIGN = New Facturae31Manager
+                PoliciesManager.POLICY_VALIDATION = New Facturae31Manager
+
+                firma = New es.mityc.firmaJava.libreria.xades.FirmaXML
+                dataToSign = New DataToSign()
+                dataToSign.setXadesFormat(EnumFormatoFirma.XAdES_BES)
+                dataToSign.setEsquema(XAdESSchemas.XAdES_132)
+                dataToSign.setPolicyKey("facturae31")
+                dataToSign.setAddPolicy(True)
+                dataToSign.setXMLEncoding("UTF-8")
+                dataToSign.setEnveloped(True)
+
+                dataToSign.addObject(New ObjectToSign(New AllXMLToSign(), "contenido comprobante", CType(Nothing, ObjectIdentifier), "text/xml", CType(Nothing, URI)))
+
+                dataToSign.setDocument(LoadXML(NamefacturaE))
+
+                ' The signed copy goes next to the invoice: the name up to and including the last
+                ' dot plus "Xsig", so "C:\f\fac.xml" becomes "C:\f\fac.Xsig".
+                docsFirmados = firma.signFile(certificado, dataToSign, privateKey, provider)
+
+                'Almacenar el documento firmado
+                UtilidadTratarNodo.saveDocumentToOutputStream(docsFirmados(0), New FileOutputStream(Mid(NamefacturaE, 1, InStrRev(NamefacturaE, ".")) & "Xsig"), True)
+            End If
+
+
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        End Try
+
+    End Sub
+    Private Function LoadXML(ByVal path As String) As Document
+        Dim dbf As DocumentBuilderFactory = DocumentBuilderFactory.newInstance()
+        ' XAdES and XML-DSig elements are identified by namespace, so the parser must keep
+        ' namespaces.
+        dbf.setNamespaceAware(True)
+        Dim db As DocumentBuilder = dbf.newDocumentBuilder()
+        Dim doc As Document = db.parse(New BufferedInputStream(New FileInputStream(path)))
+        Return doc
+    End Function
+
+    Private Function LoadCertificate(ByVal path As String, ByVal password As String, ByRef privateKey As PrivateKey, ByRef provider As Provider) As X509Certificate
+        Dim certificate As X509Certificate = Nothing
+
+        'opcional
+        provider = Nothing
+
+        privateKey = Nothing
+        Dim pkStoreManager As IPKStoreManager
+        Dim store As java.security.KeyStore
+
+        Dim certificates As List
+
+
+        Dim cert As X509Certificate = Nothing
+
+        store = java.security.KeyStore.getInstance("PKCS12")
+        ' The same password opens the PKCS#12 store and is handed on for reading the private key.
+        store.load(New BufferedInputStream(New FileInputStream(path)), password.ToCharArray())
+        pkStoreManager = New KSStore(store, New sviudes.blogspot.com.PassStoreKS(password))
+
+        'leer el certificado
+        certificates = pkStoreManager.getSignCertificates()
+
+        ' Only a store with exactly one signing certificate is used. With none or several, Nothing
+        ' is returned, and FirmaXML then writes nothing and shows no message.
+        If certificates.size() = 1 Then
+            certificate = certificates.get(0)
+
+            privateKey = pkStoreManager.getPrivateKey(certificate)
+            provider = pkStoreManager.getProvider(certificate)
+        End If
+
+        Return certificate
+    End Function
+
+End Module
