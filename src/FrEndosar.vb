@@ -65,6 +65,7 @@ Public Class FrEndosar
 
 
     Private Sub Bot_BuscaBanco_Click(sender As Object, e As EventArgs) Handles Bot_BuscaBanco.Click
+        Busca_Codigo()
     End Sub
 
     Private Sub FrEndosar_Load(sender As Object, e As EventArgs) Handles MyBase.Load

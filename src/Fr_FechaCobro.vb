@@ -31,6 +31,10 @@ Public Class Fr_FechaCobro
         DataBase.CloseDB()
     End Sub
 
+    Private Sub Bot_BuscaBanco_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Busca_Codigo()
+    End Sub
+
     Private Sub Cl_CodBanco_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Cl_CodBanco.KeyPress
 
         If e.KeyChar = Chr(Keys.Return) Then 'Enter 

@@ -86,7 +86,7 @@ Public Class PRIncipal
             Posi = InStr(LCase(dato), "folder[") + 6
             For senssrr = Posi To Len(dato)
                 If Mid(dato, senssrr, 1) = "]" Then
-                    NamefacturaE = Mid(dato, Posi + 1, senssrr - (Posi + 1))
+                    Lbl_Fold.Text = Mid(dato, Posi + 1, senssrr - (Posi + 1))
                     Exit For
                 End If
             Next senssrr
@@ -260,7 +260,7 @@ Public Class PRIncipal
                             Trim(Ges10.Fields("direccion")) + vbCrLf +
                             Trim(Ges10.Fields("poblacion")) + vbCrLf +
                             Trim(Ges10.Fields("telefonos")) + vbCrLf + vbCrLf +
-                            "Total Importe...: " + Format(Albar.KField(51, 0), "0.00") + vbCrLf + vbCrLf
+                            "Total Importe...: " + Format(DatNumeric(Albar.KField(51, 0)), "0.00") + vbCrLf + vbCrLf
             CargadDAtosFACE()
         End If
     End Sub
@@ -593,6 +593,146 @@ Public Class PRIncipal
     End Sub
 
     ''' <summary>
+    ''' Writes the Invoices part for the loaded document: its header and issue data, the taxes per
+    ''' rate, the totals, one line per document line and, when a payment date was set, the
+    ''' installment. The lines come from Apunt for "fdv" and from FAcAp otherwise, and each line's
+    ''' tax from its key and the document date through Dat_IVAM. The root element stays open.
+    ''' </summary>
+    Public Sub Detalles()
+        Dim Lineas As NSNFileControL.NSFile = Apunt
+        Dim DatLin As New List(Of Object())
+        Dim Tasas As New List(Of Object()) ' tax type code, rate, taxable base, tax amount
+        Dim TotBruto As Double = 0
+        Dim TotImpuestos As Double = 0
+        Dim Itemx As Integer
+
+        If LCase(TipoFActura) <> "fdv" Then
+            FAcAp.Filter("\1\" & FacturaToXML)
+            Lineas = FAcAp
+        End If
+
+        Lineas.MoveFirst()
+        For Itemx = 1 To Lineas.RecordCount
+            Dim Cantidad As Double = DatNumeric(Lineas.Fields("cantidad"))
+            Dim Precio As Double = DatNumeric(Lineas.Fields("precio"))
+            Dim Dto As Double = DatNumeric(Lineas.Fields("descuento"))
+            Dim Coste As Double = Math.Round(Cantidad * Precio, 2, MidpointRounding.AwayFromZero)
+            Dim ImpDto As Double = Math.Round(Coste * Dto / 100, 2, MidpointRounding.AwayFromZero)
+            Dim Bruto As Double = Coste - ImpDto
+            ' Posiva 1 is the rate and Posiva 4 is "1" for IVA (tax type 01); anything else is IGIC (03).
+            Dim Tasa As String = Dat_IVAM(Val(Lineas.Fields("tipo iva")), 1, Albar.KField(2, 0))
+            Dim TipoImp As String = IIf(Dat_IVAM(Val(Lineas.Fields("tipo iva")), 4, Albar.KField(2, 0)) = "1", "01", "03")
+            Dim Cuota As Double = Math.Round(Bruto * DatNumeric(Tasa) / 100, 2, MidpointRounding.AwayFromZero)
+
+            DatLin.Add(New Object() {Lineas.Fields("descripcion"), Cantidad, Precio, Dto, Coste, ImpDto, Bruto, TipoImp, Tasa, Cuota})
+            TotBruto = TotBruto + Bruto
+            TotImpuestos = TotImpuestos + Cuota
+
+            Dim Encontrada As Boolean = False
+            For Each Dat As Object() In Tasas
+                If Dat(0) = TipoImp And DatNumeric(Dat(1)) = DatNumeric(Tasa) Then
+                    Dat(2) = Dat(2) + Bruto
+                    Dat(3) = Dat(3) + Cuota
+                    Encontrada = True
+                End If
+            Next
+            If Not Encontrada Then Tasas.Add(New Object() {TipoImp, Tasa, Bruto, Cuota})
+            Lineas.MoveNext()
+        Next Itemx
+
+        FiCXML.WriteStartElement("Invoices")
+        FiCXML.WriteStartElement("Invoice")
+
+        FiCXML.WriteStartElement("InvoiceHeader")
+        FiCXML.WriteElementString("InvoiceNumber", ChDES(Albar.KField(4, 0), 20).Trim)
+        FiCXML.WriteElementString("InvoiceSeriesCode", ChDES(Albar.KField(3, 0), 20).Trim)
+        FiCXML.WriteElementString("InvoiceDocumentType", "FC")
+        FiCXML.WriteElementString("InvoiceClass", "OO")
+        FiCXML.WriteEndElement() 'fin de InvoiceHeader
+
+        FiCXML.WriteStartElement("InvoiceIssueData")
+        FiCXML.WriteElementString("IssueDate", FechaDoc)
+        FiCXML.WriteElementString("InvoiceCurrencyCode", MonedaDoc)
+        FiCXML.WriteElementString("TaxCurrencyCode", MonedaDoc)
+        FiCXML.WriteElementString("LanguageName", "es")
+        FiCXML.WriteEndElement() 'fin de InvoiceIssueData
+
+        FiCXML.WriteStartElement("TaxesOutputs")
+        For Each Dat As Object() In Tasas
+            EscribeImpuesto(Dat(0), Dat(1), Dat(2), Dat(3))
+        Next
+        FiCXML.WriteEndElement() 'fin de TaxesOutputs
+
+        ' Nothing is withheld, so the total, the outstanding and the executable amounts are the same.
+        FiCXML.WriteStartElement("InvoiceTotals")
+        FiCXML.WriteElementString("TotalGrossAmount", ChangeTOP(CStr(TotBruto), 2))
+        FiCXML.WriteElementString("TotalGrossAmountBeforeTaxes", ChangeTOP(CStr(TotBruto), 2))
+        FiCXML.WriteElementString("TotalTaxOutputs", ChangeTOP(CStr(TotImpuestos), 2))
+        FiCXML.WriteElementString("TotalTaxesWithheld", ChangeTOP("0", 2))
+        FiCXML.WriteElementString("InvoiceTotal", ChangeTOP(CStr(TotBruto + TotImpuestos), 2))
+        FiCXML.WriteElementString("TotalOutstandingAmount", ChangeTOP(CStr(TotBruto + TotImpuestos), 2))
+        FiCXML.WriteElementString("TotalExecutableAmount", ChangeTOP(CStr(TotBruto + TotImpuestos), 2))
+        FiCXML.WriteEndElement() 'fin de InvoiceTotals
+
+        FiCXML.WriteStartElement("Items")
+        For Each Dat As Object() In DatLin
+            FiCXML.WriteStartElement("InvoiceLine")
+            FiCXML.WriteElementString("ItemDescription", ChDES(Dat(0), 2500).Trim)
+            FiCXML.WriteElementString("Quantity", ChangeTOP(CStr(Dat(1)), 2))
+            FiCXML.WriteElementString("UnitPriceWithoutTax", ChangeTOP(CStr(Dat(2)), 6))
+            FiCXML.WriteElementString("TotalCost", ChangeTOP(CStr(Dat(4)), 2))
+            If Dat(3) <> 0 Then
+                FiCXML.WriteStartElement("DiscountsAndRebates")
+                FiCXML.WriteStartElement("Discount")
+                FiCXML.WriteElementString("DiscountReason", "Descuento")
+                FiCXML.WriteElementString("DiscountRate", ChangeTOP(CStr(Dat(3)), 2))
+                FiCXML.WriteElementString("DiscountAmount", ChangeTOP(CStr(Dat(5)), 2))
+                FiCXML.WriteEndElement() 'fin de Discount
+                FiCXML.WriteEndElement() 'fin de DiscountsAndRebates
+            End If
+            FiCXML.WriteElementString("GrossAmount", ChangeTOP(CStr(Dat(6)), 2))
+            FiCXML.WriteStartElement("TaxesOutputs")
+            EscribeImpuesto(Dat(7), Dat(8), Dat(6), Dat(9))
+            FiCXML.WriteEndElement() 'fin de TaxesOutputs
+            FiCXML.WriteEndElement() 'fin de InvoiceLine
+        Next
+        FiCXML.WriteEndElement() 'fin de Items
+
+        ' FechaDiaPagos holds the date as dd/mm/yyyy, a line break and the account's IBAN.
+        If Trim(FechaDiaPagos) > " " Then
+            FiCXML.WriteStartElement("PaymentDetails")
+            FiCXML.WriteStartElement("Installment")
+            FiCXML.WriteElementString("InstallmentDueDate", Mid(FechaDiaPagos, 7, 4) & "-" & Mid(FechaDiaPagos, 4, 2) & "-" & Mid(FechaDiaPagos, 1, 2))
+            FiCXML.WriteElementString("InstallmentAmount", ChangeTOP(CStr(TotBruto + TotImpuestos), 2))
+            FiCXML.WriteElementString("PaymentMeans", "04")
+            Dim Cuenta As String = Trim(Mid(FechaDiaPagos, InStr(FechaDiaPagos, vbNewLine) + Len(vbNewLine)))
+            If Cuenta > " " Then
+                FiCXML.WriteStartElement("AccountToBeCredited")
+                FiCXML.WriteElementString("IBAN", ChDES(Cuenta, 34).Trim)
+                FiCXML.WriteEndElement() 'fin de AccountToBeCredited
+            End If
+            FiCXML.WriteEndElement() 'fin de Installment
+            FiCXML.WriteEndElement() 'fin de PaymentDetails
+        End If
+
+        FiCXML.WriteEndElement() 'fin de Invoice
+        FiCXML.WriteEndElement() 'fin de Invoices
+    End Sub
+
+    Private Sub EscribeImpuesto(ByVal TipoImp As String, ByVal Tasa As String, ByVal Base As Double, ByVal Cuota As Double)
+        FiCXML.WriteStartElement("Tax")
+        FiCXML.WriteElementString("TaxTypeCode", TipoImp)
+        FiCXML.WriteElementString("TaxRate", ChangeTOP(Tasa, 2))
+        FiCXML.WriteStartElement("TaxableBase")
+        FiCXML.WriteElementString("TotalAmount", ChangeTOP(CStr(Base), 2))
+        FiCXML.WriteEndElement()
+        FiCXML.WriteStartElement("TaxAmount")
+        FiCXML.WriteElementString("TotalAmount", ChangeTOP(CStr(Cuota), 2))
+        FiCXML.WriteEndElement()
+        FiCXML.WriteEndElement() 'fin de Tax
+    End Sub
+
+    ''' <summary>
     ''' The data files are closed first. The root element is then closed and the writer closed, with
     ''' any errors there ignored.
     ''' </summary>
@@ -636,7 +776,7 @@ Public Class PRIncipal
         HFile = FreeFile()
         lin = FicherInI
 
-        If Dir(Direc + "\ivadat.con", FileAttribute.Normal) = "" Then
+        If Dir(FicherInI, FileAttribute.Normal) = "" Then
             MsgBox("Revise que tiene los tipos de impuestos actualizados", MsgBoxStyle.Information, "Información - Importante")
             Exit Sub
         End If

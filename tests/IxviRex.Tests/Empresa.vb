@@ -1,0 +1,45 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The sample company copied to a new temporary folder, located as the program locates it.
+''' </summary>
+Public Module Empresa
+    Public Function Prepara() As String
+        Dim Carpeta As String = Path.Combine(Path.GetTempPath(), "ixvirex-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Carpeta)
+        For Each Fichero As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"))
+            If Not Path.GetFileName(Fichero).StartsWith("ElectronicInvoice") Then File.Copy(Fichero, Path.Combine(Carpeta, Path.GetFileName(Fichero)))
+        Next
+        Environment.SetEnvironmentVariable("NSG_EMPRESA", Carpeta)
+        Dim Util As New NSGUTIL.Util
+        Util.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEMp)
+        NamefacturaE = "" : EntidadToEndosar = "" : FechaDiaPagos = "" : TheEnD = 0
+        NameOficinaContable = "" : NameOrganoGestor = "" : NameUnidadTramitadora = ""
+        Array.Clear(DirFACE, 0, DirFACE.Length)
+        Return Carpeta
+    End Function
+
+    ''' <summary>
+    ''' Loads document Numero of type Tipo into a new main window, as the command line and the
+    ''' start do.
+    ''' </summary>
+    Public Function Carga(ByVal Numero As String, ByVal Tipo As String) As PRIncipal
+        Dim P As New PRIncipal
+        P.Carga_DAtos_INI()
+        GetType(PRIncipal).GetField("FacturaToXML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Numero)
+        GetType(PRIncipal).GetField("TipoFActura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Tipo)
+        P.AbrirDAtos()
+        Return P
+    End Function
+
+    ''' <summary>
+    ''' Writes the loaded document into Carpeta as ACEPTAR does, and reads the file back.
+    ''' </summary>
+    Public Function Escribe(ByVal P As PRIncipal, ByVal Carpeta As String) As XmlDocument
+        P.Lbl_Fold.Text = Carpeta
+        P.Procesando()
+        Dim Doc As New XmlDocument
+        Doc.LoadXml(File.ReadAllText(NamefacturaE))
+        Return Doc
+    End Function
+End Module
