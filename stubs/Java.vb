@@ -106,13 +106,8 @@ Namespace java.security
         End Sub
     End Class
 
-    ''' <summary>The .NET object that does the cryptography for a key.</summary>
+    ''' <summary>Only handed on: the private key does the cryptography.</summary>
     Public Class Provider
-        Friend ReadOnly Algorithm As AsymmetricAlgorithm
-
-        Friend Sub New(ByVal algorithm As AsymmetricAlgorithm)
-            Me.Algorithm = algorithm
-        End Sub
     End Class
 
 End Namespace

@@ -56,7 +56,7 @@ Namespace es.mityc.javasign.pkstore.keystore
         End Function
 
         Public Function getProvider(ByVal certificate As X509Certificate) As Provider Implements IPKStoreManager.getProvider
-            Return New Provider(certificate.Certificate.PrivateKey)
+            Return New Provider()
         End Function
     End Class
 
@@ -151,19 +151,15 @@ Namespace es.mityc.firmaJava.libreria.xades
 
     ''' <summary>What to sign and how. XAdES-BES is the one format there is, the policy comes from
     ''' PoliciesManager.POLICY_SIGN and the output is always UTF-8, so the format, the policy key
-    ''' and the encoding are kept and not read.</summary>
+    ''' and the encoding are taken and not kept.</summary>
     Public Class DataToSign
-        Friend XadesFormat As EnumFormatoFirma
         Friend Esquema As XAdESSchemas
-        Friend PolicyKey As String
         Friend AddPolicy As Boolean
-        Friend XMLEncoding As String
         Friend Enveloped As Boolean
         Friend Doc As Document
         Friend ReadOnly Objects As New System.Collections.Generic.List(Of es.mityc.javasign.xml.refs.ObjectToSign)
 
         Public Sub setXadesFormat(ByVal format As EnumFormatoFirma)
-            XadesFormat = format
         End Sub
 
         Public Sub setEsquema(ByVal schema As XAdESSchemas)
@@ -171,7 +167,6 @@ Namespace es.mityc.firmaJava.libreria.xades
         End Sub
 
         Public Sub setPolicyKey(ByVal key As String)
-            PolicyKey = key
         End Sub
 
         Public Sub setAddPolicy(ByVal add As Boolean)
@@ -179,7 +174,6 @@ Namespace es.mityc.firmaJava.libreria.xades
         End Sub
 
         Public Sub setXMLEncoding(ByVal encoding As String)
-            XMLEncoding = encoding
         End Sub
 
         Public Sub setEnveloped(ByVal isEnveloped As Boolean)
