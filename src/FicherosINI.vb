@@ -44,6 +44,23 @@ Public Class FicherosINI
         File.WriteAllLines(Fichero, Lineas.ToArray)
     End Sub
 
+    ''' <summary>
+    ''' A secret, such as the certificate's password, is kept protected for the current user
+    ''' (DPAPI) and read back in the clear. A value kept in the clear before is read as it is.
+    ''' </summary>
+    Public Sub GrabaClaveINI(ByVal Fichero As String, ByVal Seccion As String, ByVal Clave As String, ByVal Valor As String)
+        GrabaINI(Fichero, Seccion, Clave, Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(Valor), Nothing, DataProtectionScope.CurrentUser)))
+    End Sub
+
+    Public Function LeeClaveINI(ByVal Fichero As String, ByVal Seccion As String, ByVal Clave As String) As String
+        Dim Valor As String = LeeINI(Fichero, Seccion, Clave)
+        Try
+            Return Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(Valor), Nothing, DataProtectionScope.CurrentUser))
+        Catch ex As Exception
+            Return Valor
+        End Try
+    End Function
+
     Private Function BuscaSeccion(ByVal Lineas As List(Of String), ByVal Seccion As String) As Integer
         For I As Integer = 0 To Lineas.Count - 1
             If LCase(Lineas(I).Trim) = "[" & LCase(Seccion.Trim) & "]" Then Return I

@@ -23,9 +23,10 @@ Module FirmarConJAVA
         'para leer un fichero pfx
         privateKey = Nothing
         provider = Nothing
-        ' This runs outside the Try, so a missing file or wrong password raises to the caller
-        ' instead of reaching the message box below.
+        ' This runs outside the Try, so a missing file, a wrong password or a store without one
+        ' signing certificate raises to the caller instead of reaching the message box below.
         Dim certificado As X509Certificate = LoadCertificate(NameFicheroFB2, PassWordFB2, privateKey, provider)
+        If certificado Is Nothing Then Throw New Exception("El fichero de la firma no tiene un único certificado con su clave privada")
 
         Try
             Dim dataToSign As DataToSign
@@ -54,17 +55,21 @@ Module FirmarConJAVA
 
                 dataToSign.setDocument(LoadXML(NamefacturaE))
 
-                ' The signed copy goes next to the invoice: the name up to and including the last
-                ' dot plus "Xsig", so "C:\f\fac.xml" becomes "C:\f\fac.Xsig".
+                ' The signed copy goes next to the invoice with the extension "Xsig", so
+                ' "C:\f\fac.xml" becomes "C:\f\fac.Xsig".
                 docsFirmados = firma.signFile(certificado, dataToSign, privateKey, provider)
 
                 'Almacenar el documento firmado
-                UtilidadTratarNodo.saveDocumentToOutputStream(docsFirmados(0), New FileOutputStream(Mid(NamefacturaE, 1, InStrRev(NamefacturaE, ".")) & "Xsig"), True)
+                Dim salida As New FileOutputStream(IO.Path.ChangeExtension(NamefacturaE, "Xsig"))
+                UtilidadTratarNodo.saveDocumentToOutputStream(docsFirmados(0), salida, True)
+                salida.close()
             End If
 
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+            ' The caller keeps the unsigned XML when signing fails.
+            Throw
         End Try
 
     End Sub
@@ -74,8 +79,12 @@ Module FirmarConJAVA
         ' namespaces.
         dbf.setNamespaceAware(True)
         Dim db As DocumentBuilder = dbf.newDocumentBuilder()
-        Dim doc As Document = db.parse(New BufferedInputStream(New FileInputStream(path)))
-        Return doc
+        Dim entrada As New BufferedInputStream(New FileInputStream(path))
+        Try
+            Return db.parse(entrada)
+        Finally
+            entrada.close()
+        End Try
     End Function
 
     Private Function LoadCertificate(ByVal path As String, ByVal password As String, ByRef privateKey As PrivateKey, ByRef provider As Provider) As X509Certificate
@@ -95,14 +104,19 @@ Module FirmarConJAVA
 
         store = java.security.KeyStore.getInstance("PKCS12")
         ' The same password opens the PKCS#12 store and is handed on for reading the private key.
-        store.load(New BufferedInputStream(New FileInputStream(path)), password.ToCharArray())
+        Dim entrada As New BufferedInputStream(New FileInputStream(path))
+        Try
+            store.load(entrada, password.ToCharArray())
+        Finally
+            entrada.close()
+        End Try
         pkStoreManager = New KSStore(store, New sviudes.blogspot.com.PassStoreKS(password))
 
         'leer el certificado
         certificates = pkStoreManager.getSignCertificates()
 
         ' Only a store with exactly one signing certificate is used. With none or several, Nothing
-        ' is returned, and FirmaXML then writes nothing and shows no message.
+        ' is returned, and FirmaXML then writes nothing and raises an error.
         If certificates.size() = 1 Then
             certificate = certificates.get(0)
 

@@ -18,14 +18,14 @@ Public Class Fr_ConfigFirma
         ' "C:\Datos\ElectronicInvoice01.Ini". This only fills the text boxes; the signing globals
         ' change only in Graba_VAlores.
         Cl_NameFB2.Text = Trim(AA.LeeINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", ""))
-        Cl_PaSS.Text = Trim(AA.LeeINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", ""))
+        Cl_PaSS.Text = Trim(AA.LeeClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile"))
     End Sub
     Public Sub Graba_VAlores()
         Dim AA As New FicherosINI
         AA.GrabaINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", Cl_NameFB2.Text.Trim)
-        ' The password is stored as typed, but the global keeps the trimmed value, and
-        ' Carga_Valores trims it again when reading.
-        AA.GrabaINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", Cl_PaSS.Text)
+        ' The password is stored as typed, protected for the current user, but the global keeps
+        ' the trimmed value, and Carga_Valores trims it again when reading.
+        AA.GrabaClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", Cl_PaSS.Text)
         NameFicheroFB2 = Cl_NameFB2.Text.Trim
         PassWordFB2 = Cl_PaSS.Text.Trim
     End Sub

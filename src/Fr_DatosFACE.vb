@@ -49,7 +49,8 @@ Public Class Fr_DatosFACE
         ' Text boxes and labels are stored at the index given by their last two characters, and
         ' their TabIndex is replaced by it, so ActiveControl.TabIndex finds the slot. TextBox_01
         ' to TextBox_07 give slots 1 to 7 and TpCL = 7; the loops over 1 To TpCL rely on that run
-        ' having no gaps. Label1 to Label3 give Val("l1") = 0 and share slot 0.
+        ' having no gaps. Only the placeholders Label_01 to Label_07 take a slot, so the plain
+        ' labels Label1 to Label3 keep their own TabIndex and no click handler.
         For Each Control As Control In Me.Controls
             Select Case InStr(LCase(Control.Name), "textbox")
                 Case Is > 0
@@ -65,7 +66,7 @@ Public Class Fr_DatosFACE
                     End With
                     TpCL = TpCL + 1
                 Case Else
-                    Select Case InStr(LCase(Control.Name), "label")
+                    Select Case InStr(LCase(Control.Name), "label_")
                         Case Is > 0
                             Indice = Val(Strings.Right(Control.Name, 2))
                             Lbl_Cl(Indice) = Control

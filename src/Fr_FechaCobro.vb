@@ -60,8 +60,10 @@ Public Class Fr_FechaCobro
         ' does.
         If Val(Cl_CodBanco.Text) > 0 Then
             Z_FacturaE.FechaDiaPagos = Cl_Fecha.Text
-            ' Keeps the last 24 characters of the name label, where the bank fields end; an
-            ' unfound code leaves the label empty, so only the date and a line break remain.
+            ' The code is looked up again, so the name label is the typed code's bank. Keeps the
+            ' last 24 characters of the label, where the bank fields end; an unfound code leaves
+            ' the label empty, so only the date and a line break remain.
+            Busca_Codigo()
             Z_FacturaE.FechaDiaPagos = Z_FacturaE.FechaDiaPagos & vbNewLine & Strings.Right(Lbl_Name_Banco.Text, 24)
         Else
             Z_FacturaE.FechaDiaPagos = ""

@@ -65,7 +65,7 @@ Public Class PRIncipal
         End If
         ' The signing file and password are read whatever IniToread is.
         NameFicheroFB2 = Trim(lectini.LeeINI(FicINI, "ElectronicInvoice", "NameFile"))
-        PassWordFB2 = Trim(lectini.LeeINI(FicINI, "ElectronicInvoice", "PassFile"))
+        PassWordFB2 = Trim(lectini.LeeClaveINI(FicINI, "ElectronicInvoice", "PassFile"))
     End Sub
 
     Public Sub CargaTexTCommand()
@@ -199,7 +199,8 @@ Public Class PRIncipal
         ' estos datosse encuentran en Zalterio\Ges00net000.ini - Seccion de Empresa
 
         If LCase(Trim(DatosMyEmp(5).ToString)) = "españa" Then DatosMyEmp.Add("ESP")
-        If DatosMyEmp.Count < 12 Then
+        ' Every key is added, blank or not, so the items that hold a value are counted.
+        If DatosMyEmp.Cast(Of Object).Count(Function(Dato) Trim(Dato) > " ") < 12 Then
             MsgBox("Configure correctamente su empresa para utilizar los datos de la firma electrónica" & vbCrLf &
                    "Debe acudir a la configuración de Zalterio ERP " & vbCrLf &
                    "General -> Configuración General -> Datos Generales de la Empresa" & vbCrLf &
@@ -739,7 +740,7 @@ Public Class PRIncipal
     Public Sub CerrarDatos()
         Albar.CloseDB()
         Apunt.CloseDB()
-        Facto.CloseDB()
+        FAceC.CloseDB()
         FAcAp.CloseDB()
         Ges10.CloseDB()
         ArtiC.CloseDB()
@@ -781,18 +782,19 @@ Public Class PRIncipal
             Exit Sub
         End If
 
-        Dim FiLeRead As New StreamReader(FicherInI)
-        Dim Temp As String = ""
-        Do
-            Temp = FiLeRead.ReadLine
-            Elemnt = Split(Temp, vbTab)
-            Dim Icontrol As Integer = 0
-            For Icontrol = 0 To UBound(Elemnt)
-                Dat_IVa(IPOSI, Icontrol) = Trim(Elemnt(Icontrol))
-            Next Icontrol
-            IPOSI = IPOSI + 1
-        Loop Until Temp Is Nothing
-        FiLeRead.Close()
+        Using FiLeRead As New StreamReader(FicherInI)
+            Dim Temp As String = ""
+            Do
+                Temp = FiLeRead.ReadLine
+                If Temp Is Nothing Then Exit Do
+                Elemnt = Split(Temp, vbTab)
+                Dim Icontrol As Integer = 0
+                For Icontrol = 0 To UBound(Elemnt)
+                    Dat_IVa(IPOSI, Icontrol) = Trim(Elemnt(Icontrol))
+                Next Icontrol
+                IPOSI = IPOSI + 1
+            Loop Until Temp Is Nothing
+        End Using
 
         ' Marks the table as loaded, which switches Dat_IVAM from direct indexing to searching by
         ' key and date.
@@ -924,8 +926,8 @@ Public Class PRIncipal
                             ' A positive value in column 7 takes the place of the key in column 0.
                             If Val(Dat_IVa(ItemDat, 7)) > 0 Then ' Han llegado datos referente a la clave de iva en andalucia.
                                 Dat_IVAM = Trim(Dat_IVa(ItemDat, 7))
-                                Exit Function
                             End If
+                            Exit Function
 
 
                         Case 1
@@ -1130,7 +1132,9 @@ Public Class PRIncipal
     End Sub
 
     Private Sub BackP1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackP1.RunWorkerCompleted
-        ' Once signing completes, the unsigned XML is deleted and the program ends.
+        ' Once signing completes, the unsigned XML is deleted and the program ends. When signing
+        ' failed, the unsigned XML stays and the program goes on.
+        If e.Error IsNot Nothing Then Ico_Tiempo.Visible = False : MsgBox("Imposible realizar la firma al documento. " & vbCrLf & e.Error.Message, MsgBoxStyle.Critical) : Exit Sub
         File.Delete(NamefacturaE)
         Ico_Tiempo.Visible = False
         MsgBox("Firma realizada con Exito", MsgBoxStyle.Information)
@@ -1143,6 +1147,8 @@ Public Class PRIncipal
 
     Private Sub BackP0_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackP0.RunWorkerCompleted
         Lbl_Espera.Visible = False
+        ' A failed load blocks generation, as an incomplete company configuration does.
+        If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Critical) : TheEnD = -1 : Exit Sub
         Call CargadatosFRA()
         Cl_NameXML.Focus()
     End Sub

@@ -27,5 +27,13 @@ Public Class DialogosTests
         Fr.Bot_BuscaBanco.PerformClick()
         Fr.Bot_Aceptar.PerformClick()
         Assert.Equal("30/04/2024" & vbNewLine & "ES9121000418450200051332", FechaDiaPagos)
+
+        ' A code typed without looking it up still gives its bank's account.
+        Dim Otra As New Fr_FechaCobro
+        Otra.Show()
+        Otra.Cl_Fecha.Text = "31/05/2024"
+        Otra.Cl_CodBanco.Text = "1"
+        Otra.Bot_Aceptar.PerformClick()
+        Assert.Equal("31/05/2024" & vbNewLine & "ES9121000418450200051332", FechaDiaPagos)
     End Sub
 End Class

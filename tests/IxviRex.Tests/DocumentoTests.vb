@@ -17,6 +17,12 @@ Public Class DocumentoTests
         Assert.Contains("Oficina Contable = L01280001", P.Lbl_DatosFACE.Text)
         Assert.Contains("Unidad Tramitadora = L01280003", P.Lbl_DatosFACE.Text)
         Assert.Equal("Certificado Digital Documento 0001_150324_A1001", P.Cl_NameXML.Text)
+        Assert.Equal(0, TheEnD)
+
+        ' A company whose settings hold no values: a message, and generation is blocked.
+        File.WriteAllLines(Path.Combine(Direc, "ges00net" & CoMun & ".ini"), {"[EMPRESA]", "1=", "5="})
+        Assert.Equal(1, Empresa.Mensajes(Sub() Empresa.Carga("1001", "fac")))
+        Assert.Equal(-1, TheEnD)
     End Sub
 
     <Fact>
@@ -73,6 +79,8 @@ Public Class DocumentoTests
         Fr.TextBox_01.Text = "Intervención General"
         Fr.TextBox_05.Text = "28071"
         Fr.GRABARDireccionFACE()
+        ' A click on a plain label, such as the one for the accounting office, does nothing.
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Fr.Label1, {EventArgs.Empty})
         Fr.Bot_Aceptar.PerformClick()
         Dim Doc As XmlDocument = Empresa.Escribe(P, Carpeta)
 
@@ -92,5 +100,14 @@ Public Class DocumentoTests
         Assert.Equal("1", P.Dat_IVAM(1, 4, "15/03/24"))
         Assert.Equal("0", P.Dat_IVAM(4, 4, "15/03/24"))
         Assert.Equal("", P.Dat_IVAM(4, 1, "15/03/18"))
+        Assert.Equal("1", P.Dat_IVAM(1, 0, "15/03/24"))
+
+        ' The table takes a file of 21 lines.
+        For Clave As Integer = 5 To 19
+            File.AppendAllText(Path.Combine(Direc, "IVADAT.CON"), Clave & vbTab & "5" & vbTab & "IVA" & vbTab & "0" & vbTab & "477" & vbTab & "01/01/00" & vbTab & vbTab & vbCrLf)
+        Next
+        Dim Otro As New PRIncipal
+        Otro.Carga_DAtos_del_IVA()
+        Assert.Equal("5", Otro.Dat_IVAM(19, 1, "15/03/24"))
     End Sub
 End Class

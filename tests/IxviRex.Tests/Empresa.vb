@@ -33,6 +33,25 @@ Public Module Empresa
     End Function
 
     ''' <summary>
+    ''' Runs Accion, closing each message box that it shows as a user's click would, and returns
+    ''' how many it showed.
+    ''' </summary>
+    Public Function Mensajes(ByVal Accion As Action) As Integer
+        Dim Cajas As New List(Of Form)
+        Dim Reloj As New Timer With {.Interval = 100}
+        AddHandler Reloj.Tick, Sub()
+                                   For Each Caja As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F.Modal AndAlso Not Cajas.Contains(F)).ToList()
+                                       Cajas.Add(Caja)
+                                       Caja.Close()
+                                   Next
+                               End Sub
+        Reloj.Start()
+        Accion()
+        Reloj.Stop()
+        Return Cajas.Count
+    End Function
+
+    ''' <summary>
     ''' Writes the loaded document into Carpeta as ACEPTAR does, and reads the file back.
     ''' </summary>
     Public Function Escribe(ByVal P As PRIncipal, ByVal Carpeta As String) As XmlDocument

@@ -12,6 +12,13 @@ Public Class FicherosINITests
         Assert.Equal("/certs/empresa.p12", Otra.Cl_NameFB2.Text)
         Assert.Equal("clave secreta", Otra.Cl_PaSS.Text)
         Assert.Equal("/certs/empresa.p12", NameFicheroFB2)
+        Dim Ini As String = Path.Combine(Direc, "ElectronicInvoice" & CoMun & ".Ini")
+        Assert.DoesNotContain("clave secreta", File.ReadAllText(Ini))
+
+        ' A password kept in the clear before is read as it is.
+        File.WriteAllLines(Ini, {"[ElectronicInvoice]", "PassFile=clave antigua"})
+        Otra.Carga_Valores()
+        Assert.Equal("clave antigua", Otra.Cl_PaSS.Text)
     End Sub
 
     <Fact>

@@ -23,7 +23,27 @@ Public Class FirmaXMLTests
 
     <Fact>
     Public Sub SinCertificadoConClavePrivadaNoEscribeNada()
-        Assert.False(File.Exists(FirmarCon("nokey.p12")))
+        Assert.ThrowsAny(Of Exception)(Sub() FirmarCon("nokey.p12"))
+        Assert.False(File.Exists(Path.Combine(carpeta, "factura.Xsig")))
+    End Sub
+
+    ''' <summary>
+    ''' ACEPTAR with signing on and a file that is no certificate store: a message, and the unsigned
+    ''' XML stays.
+    ''' </summary>
+    <Fact>
+    Public Sub FirmaFallidaConservaElXMLSinFirmar()
+        Dim Datos As String = Empresa.Prepara()
+        Dim P As PRIncipal = Empresa.Carga("1001", "fac")
+        P.Lbl_Fold.Text = Datos
+        P.Ch_ActivSiGN.Checked = True
+        NameFicheroFB2 = Path.Combine(Datos, "IVADAT.CON")
+        PassWordFB2 = "clave"
+        Assert.Equal(1, Empresa.Mensajes(Sub()
+                                             GetType(PRIncipal).GetMethod("Bot_Aceptar_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(P, {P.Bot_Aceptar, EventArgs.Empty})
+                                             Do While P.BackP1.IsBusy : Application.DoEvents() : Loop
+                                         End Sub))
+        Assert.True(File.Exists(NamefacturaE))
     End Sub
 
     ''' <summary>
