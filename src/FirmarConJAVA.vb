@@ -100,8 +100,6 @@ Module FirmarConJAVA
         Dim certificates As List
 
 
-        Dim cert As X509Certificate = Nothing
-
         store = java.security.KeyStore.getInstance("PKCS12")
         ' The same password opens the PKCS#12 store and is handed on for reading the private key.
         Dim entrada As New BufferedInputStream(New FileInputStream(path))

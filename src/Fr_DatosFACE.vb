@@ -93,9 +93,7 @@ Public Class Fr_DatosFACE
     ''' when Indice + 1 &gt; TpCL, as in the last box or the code boxes (TabIndex 88 and up).
     ''' </summary>
     Private Sub ClKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
-        Dim k As String
         Dim Indice As Integer = 0
-        k = e.KeyChar
         Indice = Me.ActiveControl.TabIndex
         If e.KeyChar = ChrW(Keys.Enter) Then
             If (Indice + 1) > TpCL Then Return

@@ -184,10 +184,6 @@ Public Class PRIncipal
 
                 FAceC.Filter("\1\" + Albar.KField(0, 1))
                 FAceC.MoveFirst()
-                If Albar.RecordCount > 0 Then
-                    Dim ADddx As String = ""
-                    Dim Itemdx As Integer = 0
-                End If
                 Albar.MoveFirst()
 
 
@@ -770,12 +766,8 @@ Public Class PRIncipal
     ''' </summary>
     Public Sub Carga_DAtos_del_IVA()
         Dim FicherInI As String = Direc & "\IVADAT.CON"
-        Dim lin As String
         Dim Elemnt() As String
         Dim IPOSI As Integer = 0
-        Dim HFile As Short
-        HFile = FreeFile()
-        lin = FicherInI
 
         If Dir(FicherInI, FileAttribute.Normal) = "" Then
             MsgBox("Revise que tiene los tipos de impuestos actualizados", MsgBoxStyle.Information, "Información - Importante")
@@ -1028,10 +1020,8 @@ Public Class PRIncipal
     End Sub
 
     Private Sub PRIncipal_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
-        Dim Tecla As Char = (e.KeyChar)
-
         ' KeyPreview is set on the form, so Escape closes it whichever control has focus.
-        Select Case Tecla
+        Select Case e.KeyChar
             Case Chr(27)
                 Me.Close()
         End Select
@@ -1095,8 +1085,6 @@ Public Class PRIncipal
     End Sub
 
     Private Sub Cl_NameXML_GotFocus(sender As Object, e As EventArgs) Handles Cl_NameXML.GotFocus
-        Dim Itm As Integer = Me.ActiveControl.Tag
-
         Cl_NameXML.SelectionStart = 0
         Cl_NameXML.SelectionLength = Len(Cl_NameXML.Text)
 
