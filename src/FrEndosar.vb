@@ -23,7 +23,7 @@ Public Class FrEndosar
     End Sub
 
     Private Sub Cl_CodBanco_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Cl_CodBanco.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Return) Then
             Busca_Codigo()
         End If
     End Sub

@@ -12,7 +12,7 @@ Public Class Fr_DatosFACE
     ''' </summary>
     Private Sub Fr_DatosFACE_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Select Case e.KeyChar
-            Case Chr(27)
+            Case Chr(Keys.Escape)
                 Me.Close()
         End Select
     End Sub

@@ -86,7 +86,7 @@ Public Class Fr_FechaCobro
     End Sub
 
     Private Sub Cl_Fecha_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Cl_Fecha.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If e.KeyChar = Chr(Keys.Return) Then
             Cl_CodBanco.Focus()
         End If
     End Sub

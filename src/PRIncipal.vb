@@ -1022,7 +1022,7 @@ Public Class PRIncipal
     Private Sub PRIncipal_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is set on the form, so Escape closes it whichever control has focus.
         Select Case e.KeyChar
-            Case Chr(27)
+            Case Chr(Keys.Escape)
                 Me.Close()
         End Select
     End Sub
