@@ -37,7 +37,7 @@ Public Class FrEndosar
     End Sub
 
     Private Sub Bot_Cancelar_Click(sender As Object, e As EventArgs) Handles Bot_Cancelar.Click
-        PRIncipal.Bot_Endosar.Text = "Endosar"
+        Principal.Bot_Endosar.Text = "Endosar"
         EntidadToEndosar = ""
         Me.Close()
     End Sub
@@ -47,9 +47,9 @@ Public Class FrEndosar
         ' cancelling does.
         If Val(Cl_CodBanco.Text) > 0 Then
             EntidadToEndosar = Cl_CodBanco.Text
-            PRIncipal.Bot_Endosar.Text = "***ENDOSADA***"
+            Principal.Bot_Endosar.Text = "***ENDOSADA***"
         Else
-            PRIncipal.Bot_Endosar.Text = "Endosar"
+            Principal.Bot_Endosar.Text = "Endosar"
             EntidadToEndosar = ""
         End If
         Me.Close()

@@ -12,7 +12,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.IxviRex.PRIncipal
+            Me.MainForm = Global.IxviRex.Principal
         End Sub
     End Class
 End Namespace

@@ -10,7 +10,7 @@ Public Class DocumentoTests
     <Fact>
     Public Sub ElInicioMuestraComprador_CodigosFACe_YNombre()
         Empresa.Prepara()
-        Dim P As PRIncipal = Empresa.Carga("1001", "fac")
+        Dim P As Principal = Empresa.Carga("1001", "fac")
         P.CargadatosFRA()
 
         Assert.Equal("0001" & vbCrLf & "Ayuntamiento de Villaejemplo" & vbCrLf & "Plaza Mayor 1" & vbCrLf & "Villaejemplo" & vbCrLf & "910000001" & vbCrLf & vbCrLf & "Total Importe...: 1309,00" & vbCrLf & vbCrLf, P.Lbl_DaTF.Text)
@@ -56,7 +56,7 @@ Public Class DocumentoTests
     <Fact>
     Public Sub FechaDePagoYEndosoEnElFichero()
         Dim Carpeta As String = Empresa.Prepara()
-        Dim P As PRIncipal = Empresa.Carga("1001", "fac")
+        Dim P As Principal = Empresa.Carga("1001", "fac")
         FechaDiaPagos = "30/04/2024" & vbNewLine & "ES9121000418450200051332"
         EntidadToEndosar = "1"
         Dim Doc As XmlDocument = Empresa.Escribe(P, Carpeta)
@@ -69,7 +69,7 @@ Public Class DocumentoTests
     <Fact>
     Public Sub DatosFACeModificadosLlegaAlFichero()
         Dim Carpeta As String = Empresa.Prepara()
-        Dim P As PRIncipal = Empresa.Carga("2001", "fdv")
+        Dim P As Principal = Empresa.Carga("2001", "fdv")
         Dim Fr As New Fr_DatosFACE
         Fr.Show()
         Fr.Cl_OficinaContable.Text = "GE0000001"
@@ -92,7 +92,7 @@ Public Class DocumentoTests
     <Fact>
     Public Sub ImpuestoSegunLaFechaDelDocumento()
         Empresa.Prepara()
-        Dim P As New PRIncipal
+        Dim P As New Principal
         P.Carga_DAtos_del_IVA()
 
         Assert.Equal("21", P.Dat_IVAM(1, 1, "15/03/24"))
@@ -106,7 +106,7 @@ Public Class DocumentoTests
         For Clave As Integer = 5 To 19
             File.AppendAllText(Path.Combine(Direc, "IVADAT.CON"), Clave & vbTab & "5" & vbTab & "IVA" & vbTab & "0" & vbTab & "477" & vbTab & "01/01/00" & vbTab & vbTab & vbCrLf)
         Next
-        Dim Otro As New PRIncipal
+        Dim Otro As New Principal
         Otro.Carga_DAtos_del_IVA()
         Assert.Equal("5", Otro.Dat_IVAM(19, 1, "15/03/24"))
     End Sub

@@ -23,11 +23,11 @@ Public Module Empresa
     ''' Loads document Numero of type Tipo into a new main window, as the command line and the
     ''' start do.
     ''' </summary>
-    Public Function Carga(ByVal Numero As String, ByVal Tipo As String) As PRIncipal
-        Dim P As New PRIncipal
+    Public Function Carga(ByVal Numero As String, ByVal Tipo As String) As Principal
+        Dim P As New Principal
         P.Carga_DAtos_INI()
-        GetType(PRIncipal).GetField("FacturaToXML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Numero)
-        GetType(PRIncipal).GetField("TipoFActura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Tipo)
+        GetType(Principal).GetField("FacturaToXML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Numero)
+        GetType(Principal).GetField("TipoFActura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Tipo)
         P.AbrirDAtos()
         Return P
     End Function
@@ -54,7 +54,7 @@ Public Module Empresa
     ''' <summary>
     ''' Writes the loaded document into Carpeta as ACEPTAR does, and reads the file back.
     ''' </summary>
-    Public Function Escribe(ByVal P As PRIncipal, ByVal Carpeta As String) As XmlDocument
+    Public Function Escribe(ByVal P As Principal, ByVal Carpeta As String) As XmlDocument
         P.Lbl_Fold.Text = Carpeta
         P.Procesando()
         Dim Doc As New XmlDocument

@@ -26,7 +26,7 @@ Public Class FicherosINITests
         Dim Carpeta As String = Empresa.Prepara()
         Dim Ini As String = Path.Combine(Carpeta, "ElectronicInvoice" & CoMun & ".Ini")
         File.WriteAllLines(Ini, {"[Otra]", "FolderXML=no", "[electronicinvoice]", "folderxml=/viejo", "NameFile=/c.p12", "", "[Final]", "x=1"})
-        Dim P As New PRIncipal
+        Dim P As New Principal
         P.Lbl_Fold.Text = "/nuevo"
         P.Ch_ActivSiGN.Checked = True
         P.GrabarlosDatosINi()
@@ -43,7 +43,7 @@ Public Class FicherosINITests
 
         ' An old ElectronicInvoice.Ini is moved to the company's name and read from there.
         File.WriteAllLines(Path.Combine(Carpeta, "ElectronicInvoice.Ini"), {"[ElectronicInvoice]", "FolderXML=/salida", "ActivSign=1"})
-        Dim P As New PRIncipal
+        Dim P As New Principal
         P.Carga_DAtos_INI()
         Assert.False(File.Exists(Path.Combine(Carpeta, "ElectronicInvoice.Ini")))
         Assert.Equal("/salida", P.Lbl_Fold.Text)

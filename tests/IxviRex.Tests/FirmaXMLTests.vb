@@ -34,13 +34,13 @@ Public Class FirmaXMLTests
     <Fact>
     Public Sub FirmaFallidaConservaElXMLSinFirmar()
         Dim Datos As String = Empresa.Prepara()
-        Dim P As PRIncipal = Empresa.Carga("1001", "fac")
+        Dim P As Principal = Empresa.Carga("1001", "fac")
         P.Lbl_Fold.Text = Datos
         P.Ch_ActivSiGN.Checked = True
         NameFicheroFB2 = Path.Combine(Datos, "IVADAT.CON")
         PassWordFB2 = "clave"
         Assert.Equal(1, Empresa.Mensajes(Sub()
-                                             GetType(PRIncipal).GetMethod("Bot_Aceptar_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(P, {P.Bot_Aceptar, EventArgs.Empty})
+                                             GetType(Principal).GetMethod("Bot_Aceptar_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(P, {P.Bot_Aceptar, EventArgs.Empty})
                                              Do While P.BackP1.IsBusy : Application.DoEvents() : Loop
                                          End Sub))
         Assert.True(File.Exists(NamefacturaE))

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Xml
 
-Public Class PRIncipal
+Public Class Principal
     Dim Albar As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim Apunt As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim Facto As NSNFileControL.NSFile = New NSNFileControL.NSFile
@@ -993,7 +993,7 @@ Public Class PRIncipal
         Return Fecha_Calculada
     End Function
 
-    Private Sub PRIncipal_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub Principal_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' Activated fires every time the form gains focus. IBegin limits the command-line parse
         ' and data load to the first time.
         If IBegin = False Then Exit Sub
@@ -1019,7 +1019,7 @@ Public Class PRIncipal
         Me.Close()
     End Sub
 
-    Private Sub PRIncipal_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub Principal_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is set on the form, so Escape closes it whichever control has focus.
         Select Case e.KeyChar
             Case Chr(Keys.Escape)
@@ -1027,7 +1027,7 @@ Public Class PRIncipal
         End Select
     End Sub
 
-    Private Sub PRIncipal_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Principal_Load(sender As Object, e As EventArgs) Handles Me.Load
         Call Configuracion_GENERAL()
         IBegin = True
     End Sub

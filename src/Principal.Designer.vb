@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class PRIncipal
+Partial Class Principal
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,7 +22,7 @@ Partial Class PRIncipal
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(PRIncipal))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Principal))
         Me.Lbl = New System.Windows.Forms.Label()
         Me.BotSalir = New System.Windows.Forms.Button()
         Me.Bot_Aceptar = New System.Windows.Forms.Button()
@@ -373,7 +373,7 @@ Partial Class PRIncipal
         Me.Bot_ConfFirma.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Bot_ConfFirma.UseVisualStyleBackColor = False
         '
-        'PRIncipal
+        'Principal
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -408,7 +408,7 @@ Partial Class PRIncipal
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.KeyPreview = True
         Me.MaximizeBox = False
-        Me.Name = "PRIncipal"
+        Me.Name = "Principal"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Factura Eléctronica FacturaE"
         CType(Me.Ico_Tiempo, System.ComponentModel.ISupportInitialize).EndInit()
