@@ -54,7 +54,7 @@ Public Class FrEndosar
         End If
         Me.Close()
     End Sub
-    Sub Configuracion_GENeral()
+    Sub Configuracion_General()
         ' Only a stored code above zero is shown again, so reopening the dialog redisplays the
         ' bank already chosen.
         If Val(EntidadToEndosar) > 0 Then
@@ -69,7 +69,7 @@ Public Class FrEndosar
     End Sub
 
     Private Sub FrEndosar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Configuracion_GENeral()
+        Configuracion_General()
     End Sub
 
 End Class

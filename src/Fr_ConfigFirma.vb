@@ -7,20 +7,20 @@ Public Class Fr_ConfigFirma
         End Select
     End Sub
     Private Sub Fr_ConfigFirma_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Call Configuracion_GENERal()
+        Call Configuracion_General()
     End Sub
-    Public Sub Configuracion_GENERal()
+    Public Sub Configuracion_General()
         Call Carga_Valores()
     End Sub
     Public Sub Carga_Valores()
         Dim AA As New FicherosINI
         ' One settings file per company: Direc "C:\Datos" and CoMun "01" give
         ' "C:\Datos\ElectronicInvoice01.Ini". This only fills the text boxes; the signing globals
-        ' change only in Graba_VAlores.
+        ' change only in Graba_Valores.
         Cl_NameFB2.Text = Trim(AA.LeeINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", ""))
         Cl_PaSS.Text = Trim(AA.LeeClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile"))
     End Sub
-    Public Sub Graba_VAlores()
+    Public Sub Graba_Valores()
         Dim AA As New FicherosINI
         AA.GrabaINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", Cl_NameFB2.Text.Trim)
         ' The password is stored as typed, protected for the current user, but the global keeps
@@ -30,7 +30,7 @@ Public Class Fr_ConfigFirma
         PassWordFB2 = Cl_PaSS.Text.Trim
     End Sub
     Private Sub Bot_Aceptar_Click(sender As Object, e As EventArgs) Handles Bot_Aceptar.Click
-        Call Graba_VAlores()
+        Call Graba_Valores()
         Close()
     End Sub
 

@@ -5,7 +5,7 @@ Public Class Fr_DatosFACE
 
     Private Sub Fr_DatosFACE_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Cl_OficinaContable.Focus()
-        EtiquetASVisibleS()
+        EtiquetasVisibles()
     End Sub
     ''' <summary>
     ''' KeyPreview is on, so Escape closes from any control without saving the codes.
@@ -17,10 +17,10 @@ Public Class Fr_DatosFACE
         End Select
     End Sub
     Private Sub Fr_DatosFACE_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Configuracion_GENERAL()
+        Configuracion_General()
     End Sub
     Private Sub Bot_Aceptar_Click(sender As Object, e As EventArgs) Handles Bot_Aceptar.Click
-        GrabarDAtos()
+        GrabarDatos()
         Me.Close()
     End Sub
     Private Sub Bot_Cancelar_Click(sender As Object, e As EventArgs) Handles Bot_Cancelar.Click
@@ -40,7 +40,7 @@ Public Class Fr_DatosFACE
     End Sub
 
 #Region "CONFIGURACION GENERAL"
-    Sub Configuracion_GENERAL()
+    Sub Configuracion_General()
         Dim Indice As Integer = 0
         Cl_OficinaContable.Text = Trim(Z_FacturaE.NameOficinaContable)
         Cl_OrganoGestor.Text = Trim(Z_FacturaE.NameOrganoGestor)
@@ -60,9 +60,9 @@ Public Class Fr_DatosFACE
                         .TabIndex = Indice
                         .Tag = Indice
                         AddHandler .KeyPress, AddressOf ClKeyPress
-                        AddHandler .KeyDown, AddressOf CLMoveFocus
+                        AddHandler .KeyDown, AddressOf ClMoveFocus
                         AddHandler .GotFocus, AddressOf ClGotFocus
-                        AddHandler .LostFocus, AddressOf CLLostFocus
+                        AddHandler .LostFocus, AddressOf ClLostFocus
                     End With
                     TpCL = TpCL + 1
                 Case Else
@@ -101,7 +101,7 @@ Public Class Fr_DatosFACE
             Cl(Indice + 1).Focus()
         End If
     End Sub
-    Private Sub CLMoveFocus(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ClMoveFocus(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
         Dim Indice As Integer = 0
         Select Case e.KeyCode
             Case Keys.Up ' flecha hacia arriba
@@ -127,13 +127,13 @@ Public Class Fr_DatosFACE
     ''' Saving on every focus loss writes edits to the row of the option checked while typing,
     ''' before a click on another option reloads the boxes. Cancel does not undo these writes.
     ''' </summary>
-    Private Sub CLLostFocus(sender As Object, e As EventArgs)
-        EtiquetASVisibleS()
-        GRABARDireccionFACE()
+    Private Sub ClLostFocus(sender As Object, e As EventArgs)
+        EtiquetasVisibles()
+        GrabarDireccionFACE()
     End Sub
 #End Region
 
-    Sub GrabarDAtos()
+    Sub GrabarDatos()
         Z_FacturaE.NameOficinaContable = Cl_OficinaContable.Text
         Z_FacturaE.NameOrganoGestor = Cl_OrganoGestor.Text
         Z_FacturaE.NameUnidadTramitadora = Cl_UnidadTramitadora.Text
@@ -148,7 +148,7 @@ Public Class Fr_DatosFACE
     ''' Trim removes only spaces, so an empty box, or one starting with a control character,
     ''' compares below " " and shows its placeholder.
     ''' </summary>
-    Public Sub EtiquetASVisibleS()
+    Public Sub EtiquetasVisibles()
         Dim I As Integer
         For I = 1 To TpCL
             If Trim(Cl(I).Text) < " " Then
@@ -163,32 +163,32 @@ Public Class Fr_DatosFACE
     ''' checked now.
     ''' </summary>
     Private Sub opt_DirOC_CheckedChanged(sender As Object, e As EventArgs) Handles opt_DirOC.CheckedChanged
-        CArgarDireccionFACE()
-        CambiaLArgoForm()
+        CargarDireccionFACE()
+        CambiaLargoForm()
     End Sub
 
     Private Sub Opt_DirOG_CheckedChanged(sender As Object, e As EventArgs) Handles Opt_DirOG.CheckedChanged
-        CArgarDireccionFACE()
-        CambiaLArgoForm()
+        CargarDireccionFACE()
+        CambiaLargoForm()
     End Sub
 
     Private Sub Opt_DirUT_CheckedChanged(sender As Object, e As EventArgs) Handles Opt_DirUT.CheckedChanged
-        CArgarDireccionFACE()
-        CambiaLArgoForm()
+        CargarDireccionFACE()
+        CambiaLargoForm()
     End Sub
     ''' <summary>
     ''' Widens the form to show the address boxes, e.g. 428 + 350 = 778, with Cancel moved to 778 -
     ''' 128 - 50 = 600.
     ''' </summary>
-    Sub CambiaLArgoForm()
+    Sub CambiaLargoForm()
         Me.Width = Cl(1).Width + 350
         Bot_Cancelar.Left = Me.Width - Bot_Cancelar.Width - 50
-        EtiquetASVisibleS()
+        EtiquetasVisibles()
     End Sub
     ''' <summary>
     ''' With no option checked Tp_opt stays 0, so row 0 is written.
     ''' </summary>
-    Sub GRABARDireccionFACE()
+    Sub GrabarDireccionFACE()
         Dim Tp_opt As Integer
         If opt_DirOC.Checked = True Then
             Tp_opt = 1
@@ -201,7 +201,7 @@ Public Class Fr_DatosFACE
             Z_FacturaE.DirFACE(Tp_opt, I) = Trim(Cl(I).Text)
         Next
     End Sub
-    Sub CArgarDireccionFACE()
+    Sub CargarDireccionFACE()
         Dim Tp_opt As Integer
         If opt_DirOC.Checked = True Then
             Tp_opt = 1

@@ -71,12 +71,12 @@ Public Class Fr_FechaCobro
         Me.Close()
     End Sub
 
-    Public Sub Configuracion_GENeral()
+    Public Sub Configuracion_General()
 
     End Sub
 
     Private Sub Fr_FechaCobro_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Configuracion_GENeral()
+        Configuracion_General()
     End Sub
 
     Private Sub Calendario_DateChanged(sender As Object, e As DateRangeEventArgs) Handles Calendario.DateChanged

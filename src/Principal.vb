@@ -30,15 +30,15 @@ Public Class Principal
     Dim NameAlbar As String = "" ' Utilizaremos este String para guardarnos el nombre del document
     Dim NameApunt As String = "" ' Utilizamos este string para grabarnso datos del documento
 
-    Public Sub Configuracion_GENERAL()
+    Public Sub Configuracion_General()
         Dim SrvIMP As NSGUTIL.Util = New NSGUTIL.Util
         SrvIMP.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEMp)
         ' The INI path is built from Direc and CoMun, so it is read after the company is located.
         ' TestGoodFirma relies on the signing settings loaded here.
-        Carga_DAtos_INI()
+        Carga_Datos_INI()
         TestGoodFirma()
     End Sub
-    Public Sub Carga_DAtos_INI(Optional IniToread As Integer = 0)
+    Public Sub Carga_Datos_INI(Optional IniToread As Integer = 0)
         Dim lectini As FicherosINI = New FicherosINI
         Dim FicINI As String = ""
 
@@ -68,7 +68,7 @@ Public Class Principal
         PassWordFB2 = Trim(lectini.LeeClaveINI(FicINI, "ElectronicInvoice", "PassFile"))
     End Sub
 
-    Public Sub CargaTexTCommand()
+    Public Sub CargaTextCommand()
         Dim dato As String = ""
         Dim Posi As Integer
         Dim senssrr As Integer
@@ -116,12 +116,12 @@ Public Class Principal
     ''' Opens the data files and loads the document named on the command line. It is called again
     ''' with NoEsMiPRimeraVez True after a file has been generated.
     ''' </summary>
-    Public Sub AbrirDAtos(Optional NoEsMiPRimeraVez As Boolean = False)
+    Public Sub AbrirDatos(Optional NoEsMiPRimeraVez As Boolean = False)
         Dim itemx As Integer
 
         Dim FicINI As New FicherosINI
 
-        Call Carga_DAtos_del_IVA()
+        Call Carga_Datos_del_IVA()
         ' Comparing with " " treats an empty or blank value as missing. End stops the whole
         ' program.
         If Trim(FacturaToXML) < " " Then
@@ -240,13 +240,13 @@ Public Class Principal
         If Trim(Cl_NameXML.Text) < " " Then MsgBox("No puede continuar sin aplicar un nombre al documento electrónico", MsgBoxStyle.Critical) : TheEnD = -1
     End Sub
 
-    Public Sub CargadDAtosFACE()
+    Public Sub CargaDatosFACE()
         Lbl_DatosFACE.Text = "Oficina Contable = " & NameOficinaContable & vbCrLf &
                              "Órgano Gestor = " & NameOrganoGestor & vbCrLf &
                              "Unidad Tramitadora = " & NameUnidadTramitadora
 
     End Sub
-    Public Sub CargadatosFRA()
+    Public Sub CargaDatosFRA()
         ' A blank key on the first Albar record means nothing was loaded.
         If Trim(Albar.KField(1, 0)) < " " Then
             Lbl_DaTF.Text = "NO HAY DOCUMENTO A PROCESAR"
@@ -258,7 +258,7 @@ Public Class Principal
                             Trim(Ges10.Fields("poblacion")) + vbCrLf +
                             Trim(Ges10.Fields("telefonos")) + vbCrLf + vbCrLf +
                             "Total Importe...: " + Format(DatNumeric(Albar.KField(51, 0)), "0.00") + vbCrLf + vbCrLf
-            CargadDAtosFACE()
+            CargaDatosFACE()
         End If
     End Sub
     Public Sub Procesando()
@@ -270,7 +270,7 @@ Public Class Principal
 
         If TheEnD = -1 Then Cl_NameXML.Focus() : Exit Sub
 
-        Call CabeCera()
+        Call Cabecera()
 
         If TheEnD = -1 Then Exit Sub
 
@@ -285,7 +285,7 @@ Public Class Principal
     ''' Writes the file header, the optional factoring data and the parties. Detalles runs next,
     ''' while the root element is still open.
     ''' </summary>
-    Public Sub CabeCera()
+    Public Sub Cabecera()
         ' The bank is checked before the XML file is deleted or created, so a bad bank code leaves
         ' any previous file in place.
         If Val(EntidadToEndosar) > 0 Then
@@ -750,7 +750,7 @@ Public Class Principal
         On Error GoTo 0
     End Sub
 
-    Public Sub GrabarlosDatosINi()
+    Public Sub GrabarLosDatosINI()
         Dim FicINI As New FicherosINI
         FicINI.GrabaINI(Direc & "\" & "ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "FolderXML", Lbl_Fold.Text)
         If Ch_ActivSiGN.Checked = True Then
@@ -764,7 +764,7 @@ Public Class Principal
     ''' Loads IVADAT.CON, one tab-separated line per row of Dat_IVa. The table holds at most 21
     ''' lines of 11 fields. When the file is missing, the user is warned and the table stays empty.
     ''' </summary>
-    Public Sub Carga_DAtos_del_IVA()
+    Public Sub Carga_Datos_del_IVA()
         Dim FicherInI As String = Direc & "\IVADAT.CON"
         Dim Elemnt() As String
         Dim IPOSI As Integer = 0
@@ -891,7 +891,7 @@ Public Class Principal
                     fecha2_ok = True
                 Else
                     If Trim(F1_Desde) > " " Then
-                        If CFECHAdos(fechaimp, False, False) >= CFECHAdos(F1_Desde, False, False) Then
+                        If CFechaDos(fechaimp, False, False) >= CFechaDos(F1_Desde, False, False) Then
                             fecha1_ok = True
                         Else
                             fecha1_ok = False
@@ -901,7 +901,7 @@ Public Class Principal
                     End If
 
                     If Trim(F1_hasta) > " " Then
-                        If CFECHAdos(fechaimp, False, False) <= CFECHAdos(F1_hasta, False, False) Then
+                        If CFechaDos(fechaimp, False, False) <= CFechaDos(F1_hasta, False, False) Then
                             fecha2_ok = True
                         Else
                             fecha2_ok = False
@@ -954,7 +954,7 @@ Public Class Principal
     ''' "240305", which sorts by date, and "5-03-24" (7) gives the same. A length not handled gives
     ''' six spaces.
     ''' </summary>
-    Public Function CFECHAdos(ByVal fh As String, Optional ByVal longDate As Boolean = False, Optional ByVal DateInSpanish As Boolean = False) As String
+    Public Function CFechaDos(ByVal fh As String, Optional ByVal longDate As Boolean = False, Optional ByVal DateInSpanish As Boolean = False) As String
         Dim Fecha_Calculada As String
         Dim Separador As String = "/"
         Select Case Len(fh)
@@ -999,7 +999,7 @@ Public Class Principal
         If IBegin = False Then Exit Sub
 
         IBegin = False
-        Call CargaTexTCommand()
+        Call CargaTextCommand()
         Lbl_Espera.Visible = True
         Lbl_Espera.Refresh()
         ' The data load runs on BackP0, and the labels are filled when it completes.
@@ -1028,7 +1028,7 @@ Public Class Principal
     End Sub
 
     Private Sub Principal_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Call Configuracion_GENERAL()
+        Call Configuracion_General()
         IBegin = True
     End Sub
 
@@ -1049,12 +1049,12 @@ Public Class Principal
     Private Sub Bot_Aceptar_Click(sender As Object, e As EventArgs) Handles Bot_Aceptar.Click
         Dim SiFirmadoCorrecto As Boolean = False
 
-        ' TheEnD stays -1 when AbrirDAtos found the company configuration incomplete, which blocks
+        ' TheEnD stays -1 when AbrirDatos found the company configuration incomplete, which blocks
         ' generation.
         If TheEnD = -1 Then Exit Sub
         ' Settings are saved before generation, so the folder and signing flag persist even when
         ' generation stops.
-        Call GrabarlosDatosINi()
+        Call GrabarLosDatosINI()
 
         Call Procesando()
 
@@ -1080,7 +1080,7 @@ Public Class Principal
             If SiFirmadoCorrecto = False And Ch_ActivSiGN.Checked = False Then MsgBox("Se ha generado el fichero correctamente con formato XML , SIN FIRMAR", MsgBoxStyle.Information, "Nota")
 
             ' Reopens the files closed by CerrarDatos while keeping the FACe codes and file name.
-            Call AbrirDAtos(True)
+            Call AbrirDatos(True)
         End If
     End Sub
 
@@ -1112,7 +1112,7 @@ Public Class Principal
         Dim frDatFace As New Fr_DatosFACE
         frDatFace.ShowDialog()
         frDatFace = Nothing
-        Call CargadDAtosFACE()
+        Call CargaDatosFACE()
     End Sub
 
     Private Sub BackP1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackP1.DoWork
@@ -1130,14 +1130,14 @@ Public Class Principal
     End Sub
 
     Private Sub BackP0_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackP0.DoWork
-        Call AbrirDAtos()
+        Call AbrirDatos()
     End Sub
 
     Private Sub BackP0_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackP0.RunWorkerCompleted
         Lbl_Espera.Visible = False
         ' A failed load blocks generation, as an incomplete company configuration does.
         If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Critical) : TheEnD = -1 : Exit Sub
-        Call CargadatosFRA()
+        Call CargaDatosFRA()
         Cl_NameXML.Focus()
     End Sub
 

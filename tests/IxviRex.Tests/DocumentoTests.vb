@@ -11,7 +11,7 @@ Public Class DocumentoTests
     Public Sub ElInicioMuestraComprador_CodigosFACe_YNombre()
         Empresa.Prepara()
         Dim P As Principal = Empresa.Carga("1001", "fac")
-        P.CargadatosFRA()
+        P.CargaDatosFRA()
 
         Assert.Equal("0001" & vbCrLf & "Ayuntamiento de Villaejemplo" & vbCrLf & "Plaza Mayor 1" & vbCrLf & "Villaejemplo" & vbCrLf & "910000001" & vbCrLf & vbCrLf & "Total Importe...: 1309,00" & vbCrLf & vbCrLf, P.Lbl_DaTF.Text)
         Assert.Contains("Oficina Contable = L01280001", P.Lbl_DatosFACE.Text)
@@ -78,7 +78,7 @@ Public Class DocumentoTests
         Fr.Opt_DirOG.Checked = True
         Fr.TextBox_01.Text = "Intervención General"
         Fr.TextBox_05.Text = "28071"
-        Fr.GRABARDireccionFACE()
+        Fr.GrabarDireccionFACE()
         ' A click on a plain label, such as the one for the accounting office, does nothing.
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Fr.Label1, {EventArgs.Empty})
         Fr.Bot_Aceptar.PerformClick()
@@ -93,7 +93,7 @@ Public Class DocumentoTests
     Public Sub ImpuestoSegunLaFechaDelDocumento()
         Empresa.Prepara()
         Dim P As New Principal
-        P.Carga_DAtos_del_IVA()
+        P.Carga_Datos_del_IVA()
 
         Assert.Equal("21", P.Dat_IVAM(1, 1, "15/03/24"))
         Assert.Equal("18", P.Dat_IVAM(1, 1, "31/08/12"))
@@ -107,7 +107,7 @@ Public Class DocumentoTests
             File.AppendAllText(Path.Combine(Direc, "IVADAT.CON"), Clave & vbTab & "5" & vbTab & "IVA" & vbTab & "0" & vbTab & "477" & vbTab & "01/01/00" & vbTab & vbTab & vbCrLf)
         Next
         Dim Otro As New Principal
-        Otro.Carga_DAtos_del_IVA()
+        Otro.Carga_Datos_del_IVA()
         Assert.Equal("5", Otro.Dat_IVAM(19, 1, "15/03/24"))
     End Sub
 End Class

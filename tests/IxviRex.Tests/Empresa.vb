@@ -25,10 +25,10 @@ Public Module Empresa
     ''' </summary>
     Public Function Carga(ByVal Numero As String, ByVal Tipo As String) As Principal
         Dim P As New Principal
-        P.Carga_DAtos_INI()
+        P.Carga_Datos_INI()
         GetType(Principal).GetField("FacturaToXML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Numero)
         GetType(Principal).GetField("TipoFActura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Tipo)
-        P.AbrirDAtos()
+        P.AbrirDatos()
         Return P
     End Function
 

@@ -5,7 +5,7 @@ Public Class FicherosINITests
         Dim Fr As New Fr_ConfigFirma
         Fr.Cl_NameFB2.Text = "/certs/empresa.p12 "
         Fr.Cl_PaSS.Text = "clave secreta"
-        Fr.Graba_VAlores()
+        Fr.Graba_Valores()
 
         Dim Otra As New Fr_ConfigFirma
         Otra.Carga_Valores()
@@ -29,7 +29,7 @@ Public Class FicherosINITests
         Dim P As New Principal
         P.Lbl_Fold.Text = "/nuevo"
         P.Ch_ActivSiGN.Checked = True
-        P.GrabarlosDatosINi()
+        P.GrabarLosDatosINI()
 
         Assert.Equal({"[Otra]", "FolderXML=no", "[electronicinvoice]", "FolderXML=/nuevo", "NameFile=/c.p12", "ActivSign=1", "", "[Final]", "x=1"}, File.ReadAllLines(Ini))
     End Sub
@@ -44,7 +44,7 @@ Public Class FicherosINITests
         ' An old ElectronicInvoice.Ini is moved to the company's name and read from there.
         File.WriteAllLines(Path.Combine(Carpeta, "ElectronicInvoice.Ini"), {"[ElectronicInvoice]", "FolderXML=/salida", "ActivSign=1"})
         Dim P As New Principal
-        P.Carga_DAtos_INI()
+        P.Carga_Datos_INI()
         Assert.False(File.Exists(Path.Combine(Carpeta, "ElectronicInvoice.Ini")))
         Assert.Equal("/salida", P.Lbl_Fold.Text)
         Assert.True(P.Ch_ActivSiGN.Checked)
