@@ -53,14 +53,14 @@ Module FirmarConJAVA
 
                 dataToSign.addObject(New ObjectToSign(New AllXMLToSign(), "contenido comprobante", CType(Nothing, ObjectIdentifier), "text/xml", CType(Nothing, URI)))
 
-                dataToSign.setDocument(LoadXML(NamefacturaE))
+                dataToSign.setDocument(LoadXML(NameFacturaE))
 
                 ' The signed copy goes next to the invoice with the extension "Xsig", so
                 ' "C:\f\fac.xml" becomes "C:\f\fac.Xsig".
                 docsFirmados = firma.signFile(certificado, dataToSign, privateKey, provider)
 
                 'Almacenar el documento firmado
-                Dim salida As New FileOutputStream(IO.Path.ChangeExtension(NamefacturaE, "Xsig"))
+                Dim salida As New FileOutputStream(IO.Path.ChangeExtension(NameFacturaE, "Xsig"))
                 UtilidadTratarNodo.saveDocumentToOutputStream(docsFirmados(0), salida, True)
                 salida.close()
             End If

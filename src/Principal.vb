@@ -5,18 +5,18 @@ Public Class Principal
     Dim Albar As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim Apunt As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim Facto As NSNFileControL.NSFile = New NSNFileControL.NSFile
-    Dim FAcAp As NSNFileControL.NSFile = New NSNFileControL.NSFile
+    Dim Facap As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim Ges10 As NSNFileControL.NSFile = New NSNFileControL.NSFile
-    Dim FAceC As NSNFileControL.NSFile = New NSNFileControL.NSFile
-    Dim ArtiC As NSNFileControL.NSFile = New NSNFileControL.NSFile
+    Dim Facec As NSNFileControL.NSFile = New NSNFileControL.NSFile
+    Dim Artic As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim BancM As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim Banc2 As NSNFileControL.NSFile = New NSNFileControL.NSFile
-    Dim ApOb2 As NSNFileControL.NSFile = New NSNFileControL.NSFile
+    Dim Apob2 As NSNFileControL.NSFile = New NSNFileControL.NSFile
     Dim IBegin As Boolean
-    Dim Dat_IVa(20, 10) As String
-    Dim TipoTasK As String = ""
+    Dim Dat_IVA(20, 10) As String
+    Dim TipoTask As String = ""
     Dim FacturaToXML As String = ""
-    Dim TipoFActura As String = ""
+    Dim TipoFactura As String = ""
     Dim DatosMyEmp As New Collection
 
     Dim FiCXML As XmlTextWriter
@@ -32,7 +32,7 @@ Public Class Principal
 
     Public Sub Configuracion_General()
         Dim SrvIMP As NSGUTIL.Util = New NSGUTIL.Util
-        SrvIMP.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEMp)
+        SrvIMP.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEmp)
         ' The INI path is built from Direc and CoMun, so it is read after the company is located.
         ' TestGoodFirma relies on the signing settings loaded here.
         Carga_Datos_INI()
@@ -107,16 +107,16 @@ Public Class Principal
         If InStr(LCase(dato), "tipofa[") <> 0 Then
             Posi = InStr(LCase(dato), "tipofa[") + 6
             ' Only the three characters after "tipofa[" are kept, lowercased.
-            TipoFActura = LCase(Mid(dato, Posi + 1, 3))
+            TipoFactura = LCase(Mid(dato, Posi + 1, 3))
         End If
 
     End Sub
 
     ''' <summary>
     ''' Opens the data files and loads the document named on the command line. It is called again
-    ''' with NoEsMiPRimeraVez True after a file has been generated.
+    ''' with NoEsMiPrimeraVez True after a file has been generated.
     ''' </summary>
-    Public Sub AbrirDatos(Optional NoEsMiPRimeraVez As Boolean = False)
+    Public Sub AbrirDatos(Optional NoEsMiPrimeraVez As Boolean = False)
         Dim itemx As Integer
 
         Dim FicINI As New FicherosINI
@@ -133,19 +133,19 @@ Public Class Principal
         ' ----------------------------
         Apunt.OpenFile(Direc + "\apunt" + CoMun + ".nsd", Direc)
 
-        FAcAp.OpenFile(Direc + "\facap" + CoMun + ".nsd", Direc)
+        Facap.OpenFile(Direc + "\facap" + CoMun + ".nsd", Direc)
 
         Ges10.OpenFile(Direc + "\ges10" + CoMun + ".nsd", Direc)
 
-        ArtiC.OpenFile(Direc + "\artic" + CoMun + ".nsd", Direc)
+        Artic.OpenFile(Direc + "\artic" + CoMun + ".nsd", Direc)
 
-        FAceC.OpenFile(Direc + "\facec" + CoMun + ".nsd", Direc)
+        Facec.OpenFile(Direc + "\facec" + CoMun + ".nsd", Direc)
 
 
         BancM.OpenFile(Direc + "\bancm" + CoMun + ".nsd", Direc)
         Banc2.OpenFile(Direc + "\banc2" + CoMun + ".nsd", Direc)
 
-        ApOb2.OpenFile(Direc + "\apob2" + CoMun + ".nsd", Direc)
+        Apob2.OpenFile(Direc + "\apob2" + CoMun + ".nsd", Direc)
 
 
         ' Hay que realizar la localizaciones del N.I.F, la razon Social, y los valores de clave de IGIC e IVA.
@@ -157,7 +157,7 @@ Public Class Principal
         Next itemx
 
         ' Only "fdv" reads the albar file. Any other value, including an empty one, reads facto.
-        Select Case LCase(TipoFActura)
+        Select Case LCase(TipoFactura)
             Case "fdv"
                 Albar.OpenFile(Direc + "\albar" + CoMun + ".nsd", Direc)
                 Albar.Filter("\1\" & FacturaToXML)
@@ -166,14 +166,14 @@ Public Class Principal
                 Apunt.MoveFirst()
 
 
-                ' Ges10 and FAceC are filtered with keys from the Albar record, so Albar must be
+                ' Ges10 and Facec are filtered with keys from the Albar record, so Albar must be
                 ' filtered first.
                 Ges10.Filter("\1\" + Albar.KField(1, 0))
 
                 Ges10.MoveFirst()
 
-                FAceC.Filter("\1\" + Albar.KField(0, 1))
-                FAceC.MoveFirst()
+                Facec.Filter("\1\" + Albar.KField(0, 1))
+                Facec.MoveFirst()
 
             Case Else
                 Albar.OpenFile(Direc + "\facto" + CoMun + ".nsd", Direc)
@@ -182,8 +182,8 @@ Public Class Principal
                 Ges10.Filter("\1\" + Albar.KField(1, 0))
                 Ges10.MoveFirst()
 
-                FAceC.Filter("\1\" + Albar.KField(0, 1))
-                FAceC.MoveFirst()
+                Facec.Filter("\1\" + Albar.KField(0, 1))
+                Facec.MoveFirst()
                 Albar.MoveFirst()
 
 
@@ -201,7 +201,7 @@ Public Class Principal
                    "Debe acudir a la configuración de Zalterio ERP " & vbCrLf &
                    "General -> Configuración General -> Datos Generales de la Empresa" & vbCrLf &
                    "Presione con doble click del ratón y rellene todas los campos que se presentan.", MsgBoxStyle.Critical)
-            TheEnD = -1
+            TheEnd = -1
             Exit Sub
         End If
 
@@ -212,21 +212,21 @@ Public Class Principal
 
         MonedaDoc = "EUR"
 
-        ' On a reload (NoEsMiPRimeraVez True), the FACe codes and the file name are kept as the
+        ' On a reload (NoEsMiPrimeraVez True), the FACe codes and the file name are kept as the
         ' user left them.
-        If FAceC.RecordCount > 0 And Not (NoEsMiPRimeraVez) Then
-            NameOficinaContable = FAceC.Fields("oficina contable")
-            NameOrganoGestor = FAceC.Fields("organo gestor")
-            NameUnidadTramitadora = FAceC.Fields("unidad tramitadora")
+        If Facec.RecordCount > 0 And Not (NoEsMiPrimeraVez) Then
+            NameOficinaContable = Facec.Fields("oficina contable")
+            NameOrganoGestor = Facec.Fields("organo gestor")
+            NameUnidadTramitadora = Facec.Fields("unidad tramitadora")
         Else
-            If Not (NoEsMiPRimeraVez) Then
+            If Not (NoEsMiPrimeraVez) Then
                 NameOficinaContable = ""
                 NameOrganoGestor = ""
                 NameUnidadTramitadora = ""
             End If
         End If
 
-        If Not (NoEsMiPRimeraVez) Then
+        If Not (NoEsMiPrimeraVez) Then
             On Error Resume Next
             ' The document date loses its slashes in the suggested name, so "05/03/24" appears as
             ' "050324".
@@ -236,8 +236,8 @@ Public Class Principal
 
 
     Public Sub EscogeNameFacturaE()
-        NamefacturaE = Lbl_Fold.Text & "\" & Cl_NameXML.Text
-        If Trim(Cl_NameXML.Text) < " " Then MsgBox("No puede continuar sin aplicar un nombre al documento electrónico", MsgBoxStyle.Critical) : TheEnD = -1
+        NameFacturaE = Lbl_Fold.Text & "\" & Cl_NameXML.Text
+        If Trim(Cl_NameXML.Text) < " " Then MsgBox("No puede continuar sin aplicar un nombre al documento electrónico", MsgBoxStyle.Critical) : TheEnd = -1
     End Sub
 
     Public Sub CargaDatosFACE()
@@ -262,21 +262,21 @@ Public Class Principal
         End If
     End Sub
     Public Sub Procesando()
-        ' Each step sets TheEnD to -1 to stop the ones after it.
-        TheEnD = 0
+        ' Each step sets TheEnd to -1 to stop the ones after it.
+        TheEnd = 0
 
 
         Call EscogeNameFacturaE()
 
-        If TheEnD = -1 Then Cl_NameXML.Focus() : Exit Sub
+        If TheEnd = -1 Then Cl_NameXML.Focus() : Exit Sub
 
         Call Cabecera()
 
-        If TheEnD = -1 Then Exit Sub
+        If TheEnd = -1 Then Exit Sub
 
         Call Detalles()
 
-        If TheEnD = -1 Then Exit Sub
+        If TheEnd = -1 Then Exit Sub
 
         Call CerrarDatos()
 
@@ -295,20 +295,20 @@ Public Class Principal
                 MsgBox("Ha utilizado la opción de endosar esta factura para que la tranfieran a un banco." & vbCrLf &
                        "Pero los datos de la cuenta no son correctas y no se reflejan en la ficha de entidades financieras." & vbCrLf &
                        "Por favor, revise la cuenta y código del banco que está usando para endosar y que tenga todos los datos correctos", MsgBoxStyle.Critical)
-                TheEnD = -1
+                TheEnd = -1
                 Exit Sub
             End If
         End If
 
-        NamefacturaE = Trim(NamefacturaE)
+        NameFacturaE = Trim(NameFacturaE)
         ' ".xml" is appended unless the name already ends in it, ignoring case. Names of four
         ' characters or fewer are left as they are.
-        If Len(NamefacturaE) > 4 Then
-            If Mid(LCase(NamefacturaE), Len(NamefacturaE) - 3) <> ".xml" Then NamefacturaE = NamefacturaE & ".xml"
+        If Len(NameFacturaE) > 4 Then
+            If Mid(LCase(NameFacturaE), Len(NameFacturaE) - 3) <> ".xml" Then NameFacturaE = NameFacturaE & ".xml"
         End If
         ' An existing file of the same name is deleted before the writer opens it.
-        If Dir(NamefacturaE, FileAttribute.Archive) <> "" Then Kill(NamefacturaE)
-        FiCXML = New XmlTextWriter(NamefacturaE, System.Text.Encoding.UTF8)
+        If Dir(NameFacturaE, FileAttribute.Archive) <> "" Then Kill(NameFacturaE)
+        FiCXML = New XmlTextWriter(NameFacturaE, System.Text.Encoding.UTF8)
         FiCXML.Formatting = Formatting.Indented
         FiCXML.WriteStartDocument()
         ' The root element is left open here and is only closed in CerrarDatos.
@@ -592,7 +592,7 @@ Public Class Principal
     ''' <summary>
     ''' Writes the Invoices part for the loaded document: its header and issue data, the taxes per
     ''' rate, the totals, one line per document line and, when a payment date was set, the
-    ''' installment. The lines come from Apunt for "fdv" and from FAcAp otherwise, and each line's
+    ''' installment. The lines come from Apunt for "fdv" and from Facap otherwise, and each line's
     ''' tax from its key and the document date through Dat_IVAM. The root element stays open.
     ''' </summary>
     Public Sub Detalles()
@@ -603,9 +603,9 @@ Public Class Principal
         Dim TotImpuestos As Double = 0
         Dim Itemx As Integer
 
-        If LCase(TipoFActura) <> "fdv" Then
-            FAcAp.Filter("\1\" & FacturaToXML)
-            Lineas = FAcAp
+        If LCase(TipoFactura) <> "fdv" Then
+            Facap.Filter("\1\" & FacturaToXML)
+            Lineas = Facap
         End If
 
         Lineas.MoveFirst()
@@ -736,13 +736,13 @@ Public Class Principal
     Public Sub CerrarDatos()
         Albar.CloseDB()
         Apunt.CloseDB()
-        FAceC.CloseDB()
-        FAcAp.CloseDB()
+        Facec.CloseDB()
+        Facap.CloseDB()
         Ges10.CloseDB()
-        ArtiC.CloseDB()
+        Artic.CloseDB()
         BancM.CloseDB()
         Banc2.CloseDB()
-        ApOb2.CloseDB()
+        Apob2.CloseDB()
         On Error Resume Next
         FiCXML.WriteEndElement()
         FiCXML.WriteEndDocument()
@@ -761,7 +761,7 @@ Public Class Principal
     End Sub
 
     ''' <summary>
-    ''' Loads IVADAT.CON, one tab-separated line per row of Dat_IVa. The table holds at most 21
+    ''' Loads IVADAT.CON, one tab-separated line per row of Dat_IVA. The table holds at most 21
     ''' lines of 11 fields. When the file is missing, the user is warned and the table stays empty.
     ''' </summary>
     Public Sub Carga_Datos_del_IVA()
@@ -774,15 +774,15 @@ Public Class Principal
             Exit Sub
         End If
 
-        Using FiLeRead As New StreamReader(FicherInI)
+        Using FileRead As New StreamReader(FicherInI)
             Dim Temp As String = ""
             Do
-                Temp = FiLeRead.ReadLine
+                Temp = FileRead.ReadLine
                 If Temp Is Nothing Then Exit Do
                 Elemnt = Split(Temp, vbTab)
                 Dim Icontrol As Integer = 0
                 For Icontrol = 0 To UBound(Elemnt)
-                    Dat_IVa(IPOSI, Icontrol) = Trim(Elemnt(Icontrol))
+                    Dat_IVA(IPOSI, Icontrol) = Trim(Elemnt(Icontrol))
                 Next Icontrol
                 IPOSI = IPOSI + 1
             Loop Until Temp Is Nothing
@@ -790,7 +790,7 @@ Public Class Principal
 
         ' Marks the table as loaded, which switches Dat_IVAM from direct indexing to searching by
         ' key and date.
-        Dat_IVa(0, 10) = "n"
+        Dat_IVA(0, 10) = "n"
 
 
     End Sub
@@ -862,7 +862,7 @@ Public Class Principal
         Return DatALF
     End Function
     ''' <summary>
-    ''' Looks up a tax key in Dat_IVa. Row 0 holds the file's first line and is not searched, and
+    ''' Looks up a tax key in Dat_IVA. Row 0 holds the file's first line and is not searched, and
     ''' the scan stops at the first row with a blank key. A row applies only when fechaimp falls
     ''' inside columns 5 and 6, both inclusive. A blank bound is open, and a blank fechaimp matches
     ''' any row. No matching row returns an empty string.
@@ -874,16 +874,16 @@ Public Class Principal
 
         ' Column 10 of row 0 is set only after IVADAT.CON loads. While it is blank, the arguments
         ' index the table directly.
-        If Trim(Dat_IVa(0, 10)) < " " Then
-            Return Dat_IVa(Val(valorfound), Posiva)
+        If Trim(Dat_IVA(0, 10)) < " " Then
+            Return Dat_IVA(Val(valorfound), Posiva)
         End If
 
-        For ItemDat = 1 To UBound(Dat_IVa)
-            If Trim(Dat_IVa(ItemDat, 0)) < " " Then Exit For
-            If Val(Dat_IVa(ItemDat, 0)) = Val(valorfound.ToString.Trim) Then
+        For ItemDat = 1 To UBound(Dat_IVA)
+            If Trim(Dat_IVA(ItemDat, 0)) < " " Then Exit For
+            If Val(Dat_IVA(ItemDat, 0)) = Val(valorfound.ToString.Trim) Then
                 ' He encontrado el dato
-                F1_Desde = Dat_IVa(ItemDat, 5)
-                F1_hasta = Dat_IVa(ItemDat, 6)
+                F1_Desde = Dat_IVA(ItemDat, 5)
+                F1_hasta = Dat_IVA(ItemDat, 6)
                 fecha1_ok = False
                 fecha2_ok = False
                 If Trim(fechaimp) < " " Then
@@ -914,27 +914,27 @@ Public Class Principal
                 If fecha1_ok And fecha2_ok Then
                     Select Case Posiva
                         Case 0
-                            Dat_IVAM = Trim(Dat_IVa(ItemDat, 0))
+                            Dat_IVAM = Trim(Dat_IVA(ItemDat, 0))
                             ' A positive value in column 7 takes the place of the key in column 0.
-                            If Val(Dat_IVa(ItemDat, 7)) > 0 Then ' Han llegado datos referente a la clave de iva en andalucia.
-                                Dat_IVAM = Trim(Dat_IVa(ItemDat, 7))
+                            If Val(Dat_IVA(ItemDat, 7)) > 0 Then ' Han llegado datos referente a la clave de iva en andalucia.
+                                Dat_IVAM = Trim(Dat_IVA(ItemDat, 7))
                             End If
                             Exit Function
 
 
                         Case 1
-                            Dat_IVAM = Trim(Dat_IVa(ItemDat, 1))
+                            Dat_IVAM = Trim(Dat_IVA(ItemDat, 1))
                             Exit Function
                         Case 2
-                            Dat_IVAM = Trim(Dat_IVa(ItemDat, 3))
+                            Dat_IVAM = Trim(Dat_IVA(ItemDat, 3))
                             Exit Function
                         Case 3
-                            Dat_IVAM = Trim(Dat_IVa(ItemDat, 4))
+                            Dat_IVAM = Trim(Dat_IVA(ItemDat, 4))
                             Exit Function
                         ' Column 2 is compared to "iva" ignoring case; a match gives "1" and
                         ' anything else gives "0".
                         Case 4
-                            If LCase(Dat_IVa(ItemDat, 2)) = "iva" Then
+                            If LCase(Dat_IVA(ItemDat, 2)) = "iva" Then
                                 Dat_IVAM = "1"
                             Else
                                 Dat_IVAM = "0"
@@ -1049,18 +1049,18 @@ Public Class Principal
     Private Sub Bot_Aceptar_Click(sender As Object, e As EventArgs) Handles Bot_Aceptar.Click
         Dim SiFirmadoCorrecto As Boolean = False
 
-        ' TheEnD stays -1 when AbrirDatos found the company configuration incomplete, which blocks
+        ' TheEnd stays -1 when AbrirDatos found the company configuration incomplete, which blocks
         ' generation.
-        If TheEnD = -1 Then Exit Sub
+        If TheEnd = -1 Then Exit Sub
         ' Settings are saved before generation, so the folder and signing flag persist even when
         ' generation stops.
         Call GrabarLosDatosINI()
 
         Call Procesando()
 
-        If TheEnD = -1 Then
+        If TheEnd = -1 Then
             ' Reset so the user can correct the input and press again.
-            TheEnD = 0
+            TheEnd = 0
         Else
             If Ch_ActivSiGN.Checked = True Then
                 If NameFicheroFB2.Trim > " " And PassWordFB2.Trim > " " Then
@@ -1123,7 +1123,7 @@ Public Class Principal
         ' Once signing completes, the unsigned XML is deleted and the program ends. When signing
         ' failed, the unsigned XML stays and the program goes on.
         If e.Error IsNot Nothing Then Ico_Tiempo.Visible = False : MsgBox("Imposible realizar la firma al documento. " & vbCrLf & e.Error.Message, MsgBoxStyle.Critical) : Exit Sub
-        File.Delete(NamefacturaE)
+        File.Delete(NameFacturaE)
         Ico_Tiempo.Visible = False
         MsgBox("Firma realizada con Exito", MsgBoxStyle.Information)
         End
@@ -1136,7 +1136,7 @@ Public Class Principal
     Private Sub BackP0_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackP0.RunWorkerCompleted
         Lbl_Espera.Visible = False
         ' A failed load blocks generation, as an incomplete company configuration does.
-        If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Critical) : TheEnD = -1 : Exit Sub
+        If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Critical) : TheEnd = -1 : Exit Sub
         Call CargaDatosFRA()
         Cl_NameXML.Focus()
     End Sub

@@ -2,15 +2,15 @@ Module Z_FacturaE
     Public Direc As String = ""
     Public CoMun As String = ""
     Public DirExe As String = ""
-    Public TheEnD As Integer
-    Public NameEMp As String = ""
+    Public TheEnd As Integer
+    Public NameEmp As String = ""
     ''' <summary>
-    ''' FirmaXML signs NamefacturaE with this certificate file and password; the settings window
+    ''' FirmaXML signs NameFacturaE with this certificate file and password; the settings window
     ''' sets these two on accept.
     ''' </summary>
     Public NameFicheroFB2 As String = ""
     Public PassWordFB2 As String = ""
-    Public NamefacturaE As String = ""
+    Public NameFacturaE As String = ""
     Public NameOficinaContable As String = ""
     Public NameOrganoGestor As String = ""
     Public NameUnidadTramitadora As String = ""

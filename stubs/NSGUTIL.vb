@@ -5,15 +5,15 @@ Imports System.IO
 
 Namespace NSGUTIL
     Public Class Util
-        Public Sub LocalizaEMpresa(ByVal n As Integer, ByRef Direc As String, ByRef DirExe As String, ByRef CoMun As String, ByRef NameEMp As String)
+        Public Sub LocalizaEMpresa(ByVal n As Integer, ByRef Direc As String, ByRef DirExe As String, ByRef CoMun As String, ByRef NameEmp As String)
             DirExe = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
             Direc = Path.GetFullPath(If(Environment.GetEnvironmentVariable("NSG_EMPRESA"), DirExe))
             CoMun = ""
-            NameEMp = ""
+            NameEmp = ""
             For Each ini As String In Directory.GetFiles(Direc, "ges00net*.ini")
                 CoMun = Path.GetFileNameWithoutExtension(ini).Substring(8)
                 For Each linea As String In File.ReadAllLines(ini, System.Text.Encoding.UTF8)
-                    If linea.StartsWith("1=") Then NameEMp = linea.Substring(2).Trim()
+                    If linea.StartsWith("1=") Then NameEmp = linea.Substring(2).Trim()
                 Next
             Next
         End Sub

@@ -17,12 +17,12 @@ Public Class DocumentoTests
         Assert.Contains("Oficina Contable = L01280001", P.Lbl_DatosFACE.Text)
         Assert.Contains("Unidad Tramitadora = L01280003", P.Lbl_DatosFACE.Text)
         Assert.Equal("Certificado Digital Documento 0001_150324_A1001", P.Cl_NameXML.Text)
-        Assert.Equal(0, TheEnD)
+        Assert.Equal(0, TheEnd)
 
         ' A company whose settings hold no values: a message, and generation is blocked.
         File.WriteAllLines(Path.Combine(Direc, "ges00net" & CoMun & ".ini"), {"[EMPRESA]", "1=", "5="})
         Assert.Equal(1, Empresa.Mensajes(Sub() Empresa.Carga("1001", "fac")))
-        Assert.Equal(-1, TheEnD)
+        Assert.Equal(-1, TheEnd)
     End Sub
 
     <Fact>
@@ -30,7 +30,7 @@ Public Class DocumentoTests
         Dim Carpeta As String = Empresa.Prepara()
         Dim Doc As XmlDocument = Empresa.Escribe(Empresa.Carga("1001", "fac"), Carpeta)
 
-        Assert.Equal(Path.Combine(Carpeta, "Certificado Digital Documento 0001_150324_A1001.xml"), NamefacturaE.Replace("\", "/"))
+        Assert.Equal(Path.Combine(Carpeta, "Certificado Digital Documento 0001_150324_A1001.xml"), NameFacturaE.Replace("\", "/"))
         Assert.Equal({"Servicio de mantenimiento", "Material de oficina"}, Valores(Doc, "//Items/InvoiceLine/ItemDescription"))
         Assert.Equal({"10.00", "10.00"}, Valores(Doc, "//Items/InvoiceLine[2]/DiscountsAndRebates/Discount/*[position() > 1]"))
         Assert.Equal({"21.00", "10.00"}, Valores(Doc, "//Invoice/TaxesOutputs/Tax/TaxRate"))

@@ -12,8 +12,8 @@ Public Module Empresa
         Next
         Environment.SetEnvironmentVariable("NSG_EMPRESA", Carpeta)
         Dim Util As New NSGUTIL.Util
-        Util.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEMp)
-        NamefacturaE = "" : EntidadToEndosar = "" : FechaDiaPagos = "" : TheEnD = 0
+        Util.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEmp)
+        NameFacturaE = "" : EntidadToEndosar = "" : FechaDiaPagos = "" : TheEnd = 0
         NameOficinaContable = "" : NameOrganoGestor = "" : NameUnidadTramitadora = ""
         Array.Clear(DirFACE, 0, DirFACE.Length)
         Return Carpeta
@@ -27,7 +27,7 @@ Public Module Empresa
         Dim P As New Principal
         P.Carga_Datos_INI()
         GetType(Principal).GetField("FacturaToXML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Numero)
-        GetType(Principal).GetField("TipoFActura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Tipo)
+        GetType(Principal).GetField("TipoFactura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(P, Tipo)
         P.AbrirDatos()
         Return P
     End Function
@@ -58,7 +58,7 @@ Public Module Empresa
         P.Lbl_Fold.Text = Carpeta
         P.Procesando()
         Dim Doc As New XmlDocument
-        Doc.LoadXml(File.ReadAllText(NamefacturaE))
+        Doc.LoadXml(File.ReadAllText(NameFacturaE))
         Return Doc
     End Function
 End Module

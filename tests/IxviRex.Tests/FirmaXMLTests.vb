@@ -1,7 +1,7 @@
 Imports System.Diagnostics
 Imports System.Security.Cryptography.Xml
 
-''' <summary>FirmarConJAVA.FirmaXML signs NamefacturaE with the PKCS#12 file NameFicheroFB2 into a .Xsig beside it.</summary>
+''' <summary>FirmarConJAVA.FirmaXML signs NameFacturaE with the PKCS#12 file NameFicheroFB2 into a .Xsig beside it.</summary>
 Public Class FirmaXMLTests
     Implements IDisposable
 
@@ -43,7 +43,7 @@ Public Class FirmaXMLTests
                                              GetType(Principal).GetMethod("Bot_Aceptar_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(P, {P.Bot_Aceptar, EventArgs.Empty})
                                              Do While P.BackP1.IsBusy : Application.DoEvents() : Loop
                                          End Sub))
-        Assert.True(File.Exists(NamefacturaE))
+        Assert.True(File.Exists(NameFacturaE))
     End Sub
 
     ''' <summary>
@@ -65,7 +65,7 @@ Public Class FirmaXMLTests
 
         NameFicheroFB2 = Path.Combine(carpeta, almacen)
         PassWordFB2 = "clave"
-        NamefacturaE = Path.Combine(carpeta, "factura.xml")
+        NameFacturaE = Path.Combine(carpeta, "factura.xml")
         FirmarConJAVA.FirmaXML()
         Return Path.Combine(carpeta, "factura.Xsig")
     End Function
