@@ -13,19 +13,19 @@ Public Class Fr_ConfigFirma
         Call Carga_Valores()
     End Sub
     Public Sub Carga_Valores()
-        Dim AA As New FicherosINI
+        Dim FicINI As New FicherosINI
         ' One settings file per company: Direc "C:\Datos" and CoMun "01" give
         ' "C:\Datos\ElectronicInvoice01.Ini". This only fills the text boxes; the signing globals
         ' change only in Graba_Valores.
-        Cl_NameFB2.Text = Trim(AA.LeeINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", ""))
-        Cl_PaSS.Text = Trim(AA.LeeClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile"))
+        Cl_NameFB2.Text = Trim(FicINI.LeeINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", ""))
+        Cl_PaSS.Text = Trim(FicINI.LeeClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile"))
     End Sub
     Public Sub Graba_Valores()
-        Dim AA As New FicherosINI
-        AA.GrabaINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", Cl_NameFB2.Text.Trim)
+        Dim FicINI As New FicherosINI
+        FicINI.GrabaINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", Cl_NameFB2.Text.Trim)
         ' The password is stored as typed, protected for the current user, but the global keeps
         ' the trimmed value, and Carga_Valores trims it again when reading.
-        AA.GrabaClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", Cl_PaSS.Text)
+        FicINI.GrabaClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", Cl_PaSS.Text)
         NameFicheroFB2 = Cl_NameFB2.Text.Trim
         PassWordFB2 = Cl_PaSS.Text.Trim
     End Sub

@@ -31,8 +31,8 @@ Public Class Principal
     Dim NameApunt As String = "" ' Utilizamos este string para grabarnso datos del documento
 
     Public Sub Configuracion_General()
-        Dim SrvIMP As NSGUTIL.Util = New NSGUTIL.Util
-        SrvIMP.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEmp)
+        Dim Util As NSGUTIL.Util = New NSGUTIL.Util
+        Util.LocalizaEMpresa(0, Direc, DirExe, CoMun, NameEmp)
         ' The INI path is built from Direc and CoMun, so it is read after the company is located.
         ' TestGoodFirma relies on the signing settings loaded here.
         Carga_Datos_INI()
@@ -71,7 +71,7 @@ Public Class Principal
     Public Sub CargaTextCommand()
         Dim dato As String = ""
         Dim Posi As Integer
-        Dim senssrr As Integer
+        Dim PosiFin As Integer
 
 
         ' Tokens are found anywhere in the command line, ignoring case. A missing token leaves its
@@ -84,23 +84,23 @@ Public Class Principal
             ' it and runs to the first "]". For "folder[C:\Out]" at position 1, Posi is 7 and the
             ' value is "C:\Out".
             Posi = InStr(LCase(dato), "folder[") + 6
-            For senssrr = Posi To Len(dato)
-                If Mid(dato, senssrr, 1) = "]" Then
-                    Lbl_Fold.Text = Mid(dato, Posi + 1, senssrr - (Posi + 1))
+            For PosiFin = Posi To Len(dato)
+                If Mid(dato, PosiFin, 1) = "]" Then
+                    Lbl_Fold.Text = Mid(dato, Posi + 1, PosiFin - (Posi + 1))
                     Exit For
                 End If
-            Next senssrr
+            Next PosiFin
         End If
 
         'Vamos a buscar el dato de Factura
         If InStr(LCase(dato), "factur[") <> 0 Then
             Posi = InStr(LCase(dato), "factur[") + 6
-            For senssrr = Posi To Len(dato)
-                If Mid(dato, senssrr, 1) = "]" Then
-                    FacturaToXML = Mid(dato, Posi + 1, senssrr - (Posi + 1))
+            For PosiFin = Posi To Len(dato)
+                If Mid(dato, PosiFin, 1) = "]" Then
+                    FacturaToXML = Mid(dato, Posi + 1, PosiFin - (Posi + 1))
                     Exit For
                 End If
-            Next senssrr
+            Next PosiFin
         End If
 
         'Vamos a buscar el datos de tipofact
@@ -765,16 +765,16 @@ Public Class Principal
     ''' lines of 11 fields. When the file is missing, the user is warned and the table stays empty.
     ''' </summary>
     Public Sub Carga_Datos_del_IVA()
-        Dim FicherInI As String = Direc & "\IVADAT.CON"
+        Dim FicheroIVA As String = Direc & "\IVADAT.CON"
         Dim Elemnt() As String
         Dim IPOSI As Integer = 0
 
-        If Dir(FicherInI, FileAttribute.Normal) = "" Then
+        If Dir(FicheroIVA, FileAttribute.Normal) = "" Then
             MsgBox("Revise que tiene los tipos de impuestos actualizados", MsgBoxStyle.Information, "Información - Importante")
             Exit Sub
         End If
 
-        Using FileRead As New StreamReader(FicherInI)
+        Using FileRead As New StreamReader(FicheroIVA)
             Dim Temp As String = ""
             Do
                 Temp = FileRead.ReadLine
