@@ -27,7 +27,7 @@ Partial Class Fr_ConfigFirma
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Cl_NameFB2 = New System.Windows.Forms.TextBox()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.Cl_PaSS = New System.Windows.Forms.TextBox()
+        Me.Cl_Pass = New System.Windows.Forms.TextBox()
         Me.Bot_Aceptar = New System.Windows.Forms.Button()
         Me.Bot_Cancelar = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -85,16 +85,16 @@ Partial Class Fr_ConfigFirma
         Me.Label3.TabIndex = 81
         Me.Label3.Text = "Clave"
         '
-        'Cl_PaSS
+        'Cl_Pass
         '
-        Me.Cl_PaSS.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.AllUrl
-        Me.Cl_PaSS.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.Cl_PaSS.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Cl_PaSS.Location = New System.Drawing.Point(36, 156)
-        Me.Cl_PaSS.Name = "Cl_PaSS"
-        Me.Cl_PaSS.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.Cl_PaSS.Size = New System.Drawing.Size(301, 16)
-        Me.Cl_PaSS.TabIndex = 82
+        Me.Cl_Pass.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.AllUrl
+        Me.Cl_Pass.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.Cl_Pass.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cl_Pass.Location = New System.Drawing.Point(36, 156)
+        Me.Cl_Pass.Name = "Cl_Pass"
+        Me.Cl_Pass.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.Cl_Pass.Size = New System.Drawing.Size(301, 16)
+        Me.Cl_Pass.TabIndex = 82
         '
         'Bot_Aceptar
         '
@@ -137,7 +137,7 @@ Partial Class Fr_ConfigFirma
         Me.ClientSize = New System.Drawing.Size(502, 292)
         Me.Controls.Add(Me.Bot_Cancelar)
         Me.Controls.Add(Me.Bot_Aceptar)
-        Me.Controls.Add(Me.Cl_PaSS)
+        Me.Controls.Add(Me.Cl_Pass)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Cl_NameFB2)
         Me.Controls.Add(Me.Label1)
@@ -158,7 +158,7 @@ Partial Class Fr_ConfigFirma
     Friend WithEvents Label1 As Label
     Friend WithEvents Cl_NameFB2 As TextBox
     Friend WithEvents Label3 As Label
-    Friend WithEvents Cl_PaSS As TextBox
+    Friend WithEvents Cl_Pass As TextBox
     Friend WithEvents Bot_Aceptar As Button
     Friend WithEvents Bot_Cancelar As Button
 End Class

@@ -18,16 +18,16 @@ Public Class Fr_ConfigFirma
         ' "C:\Datos\ElectronicInvoice01.Ini". This only fills the text boxes; the signing globals
         ' change only in Graba_Valores.
         Cl_NameFB2.Text = Trim(FicINI.LeeINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", ""))
-        Cl_PaSS.Text = Trim(FicINI.LeeClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile"))
+        Cl_Pass.Text = Trim(FicINI.LeeClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile"))
     End Sub
     Public Sub Graba_Valores()
         Dim FicINI As New FicherosINI
         FicINI.GrabaINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "NameFile", Cl_NameFB2.Text.Trim)
         ' The password is stored as typed, protected for the current user, but the global keeps
         ' the trimmed value, and Carga_Valores trims it again when reading.
-        FicINI.GrabaClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", Cl_PaSS.Text)
+        FicINI.GrabaClaveINI(Direc & "\ElectronicInvoice" & CoMun & ".Ini", "ElectronicInvoice", "PassFile", Cl_Pass.Text)
         NameFicheroFB2 = Cl_NameFB2.Text.Trim
-        PassWordFB2 = Cl_PaSS.Text.Trim
+        PassWordFB2 = Cl_Pass.Text.Trim
     End Sub
     Private Sub Bot_Aceptar_Click(sender As Object, e As EventArgs) Handles Bot_Aceptar.Click
         Call Graba_Valores()

@@ -47,7 +47,7 @@ Partial Class Principal
         Me.Lbl_DatosFACE = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Bot_FechaPago = New System.Windows.Forms.Button()
-        Me.Lbl_DatosFechaPAgo = New System.Windows.Forms.Label()
+        Me.Lbl_DatosFechaPago = New System.Windows.Forms.Label()
         Me.Bot_ConfFirma = New System.Windows.Forms.Button()
         CType(Me.Ico_Tiempo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -344,17 +344,17 @@ Partial Class Principal
         Me.Bot_FechaPago.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Bot_FechaPago.UseVisualStyleBackColor = False
         '
-        'Lbl_DatosFechaPAgo
+        'Lbl_DatosFechaPago
         '
-        Me.Lbl_DatosFechaPAgo.BackColor = System.Drawing.Color.Transparent
-        Me.Lbl_DatosFechaPAgo.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Lbl_DatosFechaPAgo.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Lbl_DatosFechaPAgo.ForeColor = System.Drawing.Color.Black
-        Me.Lbl_DatosFechaPAgo.Location = New System.Drawing.Point(463, 348)
-        Me.Lbl_DatosFechaPAgo.Name = "Lbl_DatosFechaPAgo"
-        Me.Lbl_DatosFechaPAgo.Size = New System.Drawing.Size(269, 36)
-        Me.Lbl_DatosFechaPAgo.TabIndex = 92
-        Me.Lbl_DatosFechaPAgo.Text = "Fecha Cobro- Sólo para Cobros concertados"
+        Me.Lbl_DatosFechaPago.BackColor = System.Drawing.Color.Transparent
+        Me.Lbl_DatosFechaPago.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Lbl_DatosFechaPago.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Lbl_DatosFechaPago.ForeColor = System.Drawing.Color.Black
+        Me.Lbl_DatosFechaPago.Location = New System.Drawing.Point(463, 348)
+        Me.Lbl_DatosFechaPago.Name = "Lbl_DatosFechaPago"
+        Me.Lbl_DatosFechaPago.Size = New System.Drawing.Size(269, 36)
+        Me.Lbl_DatosFechaPago.TabIndex = 92
+        Me.Lbl_DatosFechaPago.Text = "Fecha Cobro- Sólo para Cobros concertados"
         '
         'Bot_ConfFirma
         '
@@ -381,7 +381,7 @@ Partial Class Principal
         Me.BackColor = System.Drawing.Color.WhiteSmoke
         Me.ClientSize = New System.Drawing.Size(776, 491)
         Me.Controls.Add(Me.Bot_ConfFirma)
-        Me.Controls.Add(Me.Lbl_DatosFechaPAgo)
+        Me.Controls.Add(Me.Lbl_DatosFechaPago)
         Me.Controls.Add(Me.Bot_FechaPago)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label5)
@@ -440,6 +440,6 @@ Partial Class Principal
     Friend WithEvents Lbl_DatosFACE As Label
     Friend WithEvents Label1 As Label
     Friend WithEvents Bot_FechaPago As Button
-    Friend WithEvents Lbl_DatosFechaPAgo As Label
+    Friend WithEvents Lbl_DatosFechaPago As Label
     Friend WithEvents Bot_ConfFirma As Button
 End Class

@@ -1157,7 +1157,7 @@ Public Class Principal
         Dim Fr_FrCob As New Fr_FechaCobro
         Fr_FrCob.ShowDialog()
         Fr_FrCob = Nothing
-        Lbl_DatosFechaPAgo.Text = FechaDiaPagos
+        Lbl_DatosFechaPago.Text = FechaDiaPagos
     End Sub
 
     Private Sub Bot_ConfFirma_Click(sender As Object, e As EventArgs) Handles Bot_ConfFirma.Click

@@ -4,13 +4,13 @@ Public Class FicherosINITests
         Empresa.Prepara()
         Dim Fr As New Fr_ConfigFirma
         Fr.Cl_NameFB2.Text = "/certs/empresa.p12 "
-        Fr.Cl_PaSS.Text = "clave secreta"
+        Fr.Cl_Pass.Text = "clave secreta"
         Fr.Graba_Valores()
 
         Dim Otra As New Fr_ConfigFirma
         Otra.Carga_Valores()
         Assert.Equal("/certs/empresa.p12", Otra.Cl_NameFB2.Text)
-        Assert.Equal("clave secreta", Otra.Cl_PaSS.Text)
+        Assert.Equal("clave secreta", Otra.Cl_Pass.Text)
         Assert.Equal("/certs/empresa.p12", NameFicheroFB2)
         Dim Ini As String = Path.Combine(Direc, "ElectronicInvoice" & CoMun & ".Ini")
         Assert.DoesNotContain("clave secreta", File.ReadAllText(Ini))
@@ -18,7 +18,7 @@ Public Class FicherosINITests
         ' A password kept in the clear before is read as it is.
         File.WriteAllLines(Ini, {"[ElectronicInvoice]", "PassFile=clave antigua"})
         Otra.Carga_Valores()
-        Assert.Equal("clave antigua", Otra.Cl_PaSS.Text)
+        Assert.Equal("clave antigua", Otra.Cl_Pass.Text)
     End Sub
 
     <Fact>
