@@ -289,8 +289,8 @@ Public Class Principal
         ' The bank is checked before the XML file is deleted or created, so a bad bank code leaves
         ' any previous file in place.
         If Val(EntidadToEndosar) > 0 Then
-            BancM.Filter("codigo = " & EntidadToEndosar.ToString)
-            Banc2.Filter("codigo = " & EntidadToEndosar.ToString)
+            BancM.Filter("codigo = " & EntidadToEndosar)
+            Banc2.Filter("codigo = " & EntidadToEndosar)
             If BancM.RecordCount = 0 Then
                 MsgBox("Ha utilizado la opción de endosar esta factura para que la tranfieran a un banco." & vbCrLf &
                        "Pero los datos de la cuenta no son correctas y no se reflejan en la ficha de entidades financieras." & vbCrLf &
@@ -853,7 +853,7 @@ Public Class Principal
         If (DatALF IsNot Nothing) Then
             DatALF = DatALF.Trim + Space(CanAnc)
             If DatALF.Length > CanAnc Then
-                DatALF = DatALF.ToString.Substring(0, CanAnc)
+                DatALF = DatALF.Substring(0, CanAnc)
             End If
         Else
             DatALF = Space(CanAnc)
